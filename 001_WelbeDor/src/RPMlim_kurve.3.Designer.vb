@@ -1,0 +1,4 @@
+Partial Class RPMlim_kurve
+    Inherits System.Windows.Forms.Form
+
+End Class
