@@ -22,12 +22,12 @@ Public Class LORMETRO2
         ' Old firmware cannot answer the ID query; AlteFirmware = 1 records this and only a notice
         ' is shown.
         If LORMETRO.LORMETRO_DLL.TagC_Firmwarealt() Then      'nur für Kompatiblilität vor 1.41 im  TagCC 0 -> wurde nich so abgefragt, also dummer Wert
-            Label1.Text = My.Resources.IDAbfragenichtmöglich
+            Label1.Text = My.Resources.Resource1.IDAbfragenichtmöglich
             LORMETRO.AlteFirmware = 1
         Else
             LORMETRO.COM_C()
             Label1.Text = LORMETRO.LORMETRO_Version
-            Label2.Text = "SN:" + CStr(LORMETRO.MStatus(LORMETRO.zone).SN) + My.Resources.vom + LORMETRO.Datum
+            Label2.Text = "SN:" + CStr(LORMETRO.MStatus(LORMETRO.zone).SN) + My.Resources.Resource1.vom + LORMETRO.Datum
             Label3.Text = "Firmware: " + LORMETRO.FirmWare_Version
         End If
 

@@ -225,13 +225,11 @@ Partial Public Class RPMlim_kurve
                     myCurve.Line.Width = 1
                     myCurve.Symbol.IsVisible = False
                     myCurve.Line.Fill = New Fill(Farben2(0))
-                    myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                     myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Mot_Poly_ZG(Obergrenze \ Schrittweite, 0), Color.Transparent, SymbolType.None)
                     myCurve.Line.Width = 1.5
                     myCurve.Symbol.IsVisible = False
                     myCurve.Line.Fill = New Fill(Farben(0))
-                    myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                     ' Walks from the band just under the top down to the lower limit. Schrittweite
                     ' must be non-zero, or the \ throws. Example: Untergrenze 50, Obergrenze 100,
@@ -242,13 +240,11 @@ Partial Public Class RPMlim_kurve
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben2(F_Map(i * Schrittweite, Untergrenze, Obergrenze, 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                         myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Mot_Poly_ZG(i, 0), Color.Transparent, SymbolType.None)
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben(F_Map(i * Schrittweite, Untergrenze, Obergrenze, 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
                     Next
 
                 End If
@@ -258,7 +254,6 @@ Partial Public Class RPMlim_kurve
                     myCurve.Line.Width = 1
                     myCurve.Symbol.IsVisible = False
                     myCurve.Line.Fill = New Fill(Farben2(0))
-                    myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                     myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Gen_Poly_ZG(Obergrenze \ Schrittweite, 0), Color.Transparent, SymbolType.None)
                     myCurve.Line.Width = 1.5
@@ -269,13 +264,11 @@ Partial Public Class RPMlim_kurve
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben2(F_Map(i * Schrittweite, Untergrenze, Obergrenze, 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                         myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Gen_Poly_ZG(i, 0), Color.Transparent, SymbolType.None)
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben(F_Map(i * Schrittweite, Untergrenze, Obergrenze, 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
                     Next
                 End If
 
@@ -287,13 +280,11 @@ Partial Public Class RPMlim_kurve
                     myCurve.Line.Width = 1
                     myCurve.Symbol.IsVisible = False
                     myCurve.Line.Fill = New Fill(Farben2(0))
-                    myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                     myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Mot_Poly_ZG(Obergrenze \ Schrittweite, 0), Color.Transparent, SymbolType.None)
                     myCurve.Line.Width = 1.5
                     myCurve.Symbol.IsVisible = False
                     myCurve.Line.Fill = New Fill(Farben(0))
-                    myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                     ' Unlike the efficiency modes, the colour comes from the band's upper value (i
                     ' + 1) * Schrittweite. With Schrittweite 5, band 19 takes its colour from 100.
@@ -302,13 +293,11 @@ Partial Public Class RPMlim_kurve
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben2(F_Map((i + 1) * Schrittweite, Untergrenze, Obergrenze, 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                         myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Mot_Poly_ZG(i, 0), Color.Transparent, SymbolType.None)
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben(F_Map((i + 1) * Schrittweite, Untergrenze, Obergrenze, 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
                     Next
 
                 End If
@@ -319,7 +308,6 @@ Partial Public Class RPMlim_kurve
                     myCurve.Line.Width = 1
                     myCurve.Symbol.IsVisible = False
                     myCurve.Line.Fill = New Fill(Farben2(0))
-                    myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                     myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Gen_Poly_ZG(Obergrenze \ Schrittweite, 0), Color.Transparent, SymbolType.None)
                     myCurve.Line.Width = 1.5
@@ -330,13 +318,11 @@ Partial Public Class RPMlim_kurve
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben2(F_Map((i + 1) * Schrittweite, Untergrenze, Obergrenze, 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                         myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Gen_Poly_ZG(i, 0), Color.Transparent, SymbolType.None)
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben(F_Map((i + 1) * Schrittweite, Untergrenze, Obergrenze, 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                     Next
 
@@ -355,13 +341,11 @@ Partial Public Class RPMlim_kurve
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben2(F_Map((i - 1), 0, (Obergrenze \ Schrittweite), 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                         myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Mot_Poly_ZG(i, 0), Color.Transparent, SymbolType.None)
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben(F_Map((i - 1), 0, (Obergrenze \ Schrittweite), 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
                     Next
                 End If
 
@@ -374,13 +358,11 @@ Partial Public Class RPMlim_kurve
                         myCurve.Line.Width = 1
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben2(F_Map((i - 1), 0, (Obergrenze \ Schrittweite), 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
 
                         myCurve = myPane_AP.AddCurve("", KL_UND_MKL_Gen_Poly_ZG(i, 0), Color.Transparent, SymbolType.None)
                         myCurve.Line.Width = 1.5
                         myCurve.Symbol.IsVisible = False
                         myCurve.Line.Fill = New Fill(Farben(F_Map((i - 1), 0, (Obergrenze \ Schrittweite), 1, 100)))
-                        myCurve.Line.Fill.Direction = FillDirection.ToNextY
                     Next
 
                 End If
@@ -397,19 +379,16 @@ Partial Public Class RPMlim_kurve
         myCurve.Line.Width = 0
         myCurve.Symbol.IsVisible = False
         myCurve.Line.Fill = New Fill(Farben2(0))
-        myCurve.Line.Fill.Bound = FillBound.BelowCurve
 
         myCurve = myPane_AP.AddCurve("", UserMax_und_IProfilGen_und_MKL_Poly_ZG(0, 0), Color.Transparent, SymbolType.None)
         myCurve.Line.Width = 0
         myCurve.Symbol.IsVisible = False
         myCurve.Line.Fill = New Fill(Farben2(0))
-        myCurve.Line.Fill.Bound = FillBound.BelowCurve
 
         myCurve = myPane_AP.AddCurve("", MKL_Poly_ZG(0, 0), Color.Transparent, SymbolType.None)
         myCurve.Line.Width = 2
         myCurve.Symbol.IsVisible = False
         myCurve.Line.Fill = New Fill(Farben(0))
-        myCurve.Line.Fill.Bound = FillBound.BelowCurve
 
         ' The colour scale appears only when at least one side's bands are drawn. Otherwise the
         ' Else branch hides it.

@@ -465,7 +465,7 @@ Partial Public Class RPMlim_kurve
             ' 11/12 of the client width minus 150, e.g. 1920 gives 1750 or 1622.
             mBitmap = New Bitmap(Me.ClientRectangle.Width - 170, zg1.Height)
         Else
-            mBitmap = New Bitmap(((Me.ClientRectangle.Width - 150) * 11 / 12), zg1.Height)
+            mBitmap = New Bitmap(CInt((Me.ClientRectangle.Width - 150) * 11 / 12), zg1.Height)
         End If
 
         Using mGraphics As Graphics = Graphics.FromImage(mBitmap)

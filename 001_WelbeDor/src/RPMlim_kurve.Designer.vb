@@ -261,15 +261,9 @@ Partial Class RPMlim_kurve
     Private LORMETRO_Projekt As Byte
     Private Untergrenze As Integer
     Private Obergrenze As Integer
-    Private Schrittweite As Integer
-    Private Schrittweite_prozent As Integer
-    Private Sub_Polygone_Max_Alt As Integer
     Private statusfenster_x As Double
     Private statusfenster_y As Double
-    Private ZG_Polygon_Counter As Integer
     Private highlight As Integer
-    Private kontext_menu_track_checked As Boolean
-    Private kontext_menu_track_ap_cursor_checked As Boolean
     Private dragCurve As ZedGraph.CurveItem
     Private selectedcurve As ZedGraph.LineItem
     Private dragindex As Integer
@@ -277,8 +271,6 @@ Partial Class RPMlim_kurve
     Private kontext_menu_punkt As Punkt
     Private cursorlabel_punkt As Punkt
     Private tracklabel_punkt As Punkt
-    Private kontextlabel_point_ok As Boolean
-    Private kontextlabel_point_pinned As Boolean
     Public track As System.IO.Stream
     Public SLK As System.IO.Stream
     Public Überschrift As String

@@ -41,6 +41,10 @@ Public Class gaskurven
         AddHandler zg1.PointValueEvent, AddressOf MyPointValueEvent
     End Sub
 
+    Private Function MyPointValueEvent(ByVal sender As ZedGraphControl, ByVal pane As GraphPane, ByVal curve As CurveItem, ByVal iPt As Integer) As String
+        Throw New NotImplementedException("issue 6")
+    End Function
+
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' An empty stored position means no layout has been saved yet, so the designer defaults
         ' stay.

@@ -19,6 +19,10 @@ Public Class vect
         AddHandler zg1.PointValueEvent, AddressOf MyPointValueEvent
     End Sub
 
+    Private Function MyPointValueEvent(ByVal sender As ZedGraphControl, ByVal pane As GraphPane, ByVal curve As CurveItem, ByVal iPt As Integer) As String
+        Throw New NotImplementedException("issue 6")
+    End Function
+
     Public Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Point.Empty means no position was saved. A window closed exactly at (0,0) is treated the
         ' same way.

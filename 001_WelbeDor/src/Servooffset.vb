@@ -1,0 +1,4 @@
+Public Class Servooffset
+    Inherits System.Windows.Forms.Form
+    ' issue 4
+End Class

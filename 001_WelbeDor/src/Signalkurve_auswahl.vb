@@ -1,0 +1,4 @@
+Public Class Signalkurve_auswahl
+    Inherits System.Windows.Forms.Form
+    ' issue 6
+End Class

@@ -1,0 +1,4 @@
+Public Class Torque_vorgabe
+    Inherits System.Windows.Forms.Form
+    ' issue 4
+End Class
