@@ -17,6 +17,7 @@
  *  - MUX: Zonen 0 und 1 haben je einen Regler, in den übrigen antwortet der MUX
  *    selbst (Projekt 4).
  *  - Codieren: out[i] = in[i] + Schlüssel(SN, i), Decodieren zieht ihn wieder ab.
+ *  - Trace-Kopf (F,4;0): Zweibytewerte LE wie im Status.
  */
 #include <math.h>
 #include <pthread.h>
@@ -455,7 +456,7 @@ static void anfrage(const unsigned char *b, int n)
     case 0x46:
         if (L == 5 && b[3] == 0xFF) { /* löschen: Antwort nach einer kurzen Pause */
             e->tr_anzahl = e->tr_anfang = e->lese_pos = e->lese_ende = 0;
-            e->letzter_satz = t;
+            e->letzter_satz = t + LOESCHDAUER; /* nach dem Löschen wird weiter aufgezeichnet */
             memcpy(G.wartend, rahmen(r, 0x46, 0), 4);
             G.wartend_len = 4;
             G.wartend_zeit = jetzt() + LOESCHDAUER;
