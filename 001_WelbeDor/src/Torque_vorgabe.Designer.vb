@@ -36,7 +36,7 @@ Partial Class Torque_vorgabe
         Me.Label1.Location = New System.Drawing.Point(12, 17)
         Me.Label1.Name = "Label1"
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Drehmomentvorgabe Iq (A):"
+        Me.Label1.Text = "Drehmoment Iq (A):"
         '
         'NumericUpDown1
         '
