@@ -35,7 +35,7 @@ Public Class ControlTests
     End Function
 
     ' Job 21: Expert Button5 öffnet das Steuerfenster; es zeigt die Live-Werte und sendet mit
-    ' CheckBox2 seinen Sollwert, den der Regler im nächsten Status als Servosignal meldet.
+    ' CheckBox2 seinen Sollwert, den der Regler als Servosignal meldet (ohne Sollwert 1100..1900 µs).
     <Fact>
     Public Sub Steuerfenster_zeigt_Werte_und_sendet_Sollwert()
         Verbinden("standard")
@@ -45,15 +45,14 @@ Public Class ControlTests
         Try
             Assert.True(C.Visible)
             Assert.EndsWith(" rpm", C.Label9.Text)
-            C.NumericUpDown1.Value = 1600
+            C.NumericUpDown1.Value = 2100
             C.CheckBox2.Checked = True
             C.Timer1_Prog()
-            C.Timer1_Prog()
-            Assert.Equal(1600, CInt(Status().us))
-            Assert.Equal("1600 µs", C.Label12.Text)
+            Assert.Equal(2100, CInt(Status().us))
+            Assert.Equal("2100 µs", C.Label12.Text)
             C.CheckBox2.Checked = False
             C.Timer1_Prog()
-            Assert.NotEqual(1600, CInt(Status().us))
+            Assert.NotEqual(2100, CInt(Status().us))
         Finally
             C.Close()
         End Try
