@@ -1,11 +1,81 @@
+''' <summary>
+''' Bootloader des Reglers: Abfrage beim Start und Firmware-Update. Eine Firmwaredatei ist das Abbild
+''' in Blöcken zu 2064 Byte (16 Byte Kopf + 2048 Byte Daten), die unverändert gesendet werden. Der Kopf
+''' des ersten Blocks nennt Projekt ([0]) und Version ([1..2], niederwertiges Byte zuerst).
+''' </summary>
 Partial Public Class Boot
+    Private LORMETRO_DLL As New LORMETRO_DLL
+    Private Const Blocklänge As Integer = 2064
+
+    ''' <summary>
+    ''' echoUSB(0) liefert FF, wenn nichts antwortet (die Firmware läuft); der Bootloader antwortet
+    ''' mit einem Byte, dem Projekt.
+    ''' </summary>
     Public Function bootloader_abfrage(ByRef Projekt As Byte) As Byte
-        Throw New NotImplementedException("issue 8")
+        Dim Antwort As Byte
+        LORMETRO_DLL.echoUSB(0, Antwort)
+        If Antwort <> &HFF Then
+            Projekt = Antwort
+            Return 1
+        End If
+        Return 0
     End Function
+
+    ''' <summary>
+    ''' Fragt nach der Firmwaredatei und lädt sie. Das Fenster dazu ist jedes Mal ein neues, so dass
+    ''' ein zweites Update auch geht, nachdem der Aufrufer dieses Fenster geschlossen hat.
+    ''' Modus 0: die Firmware läuft noch, 1: der Bootloader läuft schon.
+    ''' </summary>
     Public Sub boot_firmware(ByVal Projekt As Byte, ByVal Modus As Byte, ByVal Version As Short)
-        Throw New NotImplementedException("issue 8")
+        Dim Fenster As New Boot
+        Fenster.OpenFileDialog1.FileName = ""
+        If Fenster.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+            Fenster.Firmware_laden(Fenster.OpenFileDialog1.FileName, Projekt, Modus, Version)
+        End If
+        Fenster.Close()
     End Sub
+
+    ''' <summary>
+    ''' Prüft die Datei (Projekt gleich, Version nicht älter als Version), zeigt den Fortschritt,
+    ''' startet im Modus 0 den Bootloader (Com_SLP_BOOT), sendet die Blöcke mit echoUSB_SLR und startet
+    ''' den Regler neu (COM_R_HW). Kehrt erst am Ende zurück.
+    ''' </summary>
+    Public Sub Firmware_laden(ByVal Datei As String, ByVal Projekt As Byte, ByVal Modus As Byte, ByVal Version As Short)
+        Dim Abbild() As Byte = IO.File.ReadAllBytes(Datei)
+        If Abbild.Length = 0 OrElse Abbild.Length Mod Blocklänge <> 0 OrElse Abbild(0) <> Projekt OrElse Abbild(1) + Abbild(2) * 256 < Version Then
+            MsgBox(My.Resources.Resource1.KeinkompatiblesFirmwarefilegewählt, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground)
+            Exit Sub
+        End If
+        Dim Block(Blocklänge - 1) As Byte
+        Dim Antwort(3) As UShort
+        Label1.Text = My.Resources.Resource1.Firmwarewirdgeladen
+        ProgressBar1.Maximum = Abbild.Length \ Blocklänge
+        Me.Show()
+        Application.DoEvents()
+        If Modus = 0 Then
+            LORMETRO_DLL.Com_SLP_BOOT(1)
+        End If
+        For b = 0 To ProgressBar1.Maximum - 1
+            Array.Copy(Abbild, b * Blocklänge, Block, 0, Blocklänge)
+            LORMETRO_DLL.echoUSB_SLR(Block, Antwort)
+            ProgressBar1.Value = b + 1
+            Application.DoEvents()
+        Next
+        LORMETRO_DLL.COM_R_HW()
+    End Sub
+
     Public Sub SpracheWählen(ByRef Sprache_LORMETRO As Byte)
-        Throw New NotImplementedException("issue 8")
+        My.Settings.Sprache = Sprache_LORMETRO
+        ' 0 selects German; any other value selects English.
+        If My.Settings.Sprache = 0 Then
+            My.Application.ChangeUICulture("de")
+            My.Application.ChangeCulture("de-DE")
+            Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("de-DE")
+        Else
+            My.Application.ChangeUICulture("en")
+            My.Application.ChangeCulture("en-US")
+            Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("en-US")
+
+        End If
     End Sub
 End Class
