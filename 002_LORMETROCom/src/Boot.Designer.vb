@@ -24,7 +24,6 @@ Partial Class Boot
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
-        Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.SuspendLayout()
         '
         'Label1
@@ -43,12 +42,6 @@ Partial Class Boot
         Me.ProgressBar1.Style = System.Windows.Forms.ProgressBarStyle.Continuous
         Me.ProgressBar1.TabIndex = 1
         '
-        'OpenFileDialog1
-        '
-        Me.OpenFileDialog1.DefaultExt = "bin"
-        Me.OpenFileDialog1.Filter = "Firmware (*.bin)|*.bin|Alle Dateien (*.*)|*.*"
-        Me.OpenFileDialog1.Title = "Firmwaredatei wählen"
-        '
         'Boot
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
@@ -66,5 +59,4 @@ Partial Class Boot
     End Sub
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
-    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
 End Class

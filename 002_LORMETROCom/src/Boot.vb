@@ -22,23 +22,24 @@ Partial Public Class Boot
     End Function
 
     ''' <summary>
-    ''' Fragt nach der Firmwaredatei und lädt sie. Das Fenster dazu ist jedes Mal ein neues, so dass
-    ''' ein zweites Update auch geht, nachdem der Aufrufer dieses Fenster geschlossen hat.
-    ''' Modus 0: die Firmware läuft noch, 1: der Bootloader läuft schon.
+    ''' Fragt nach der Firmwaredatei und lädt sie. Modus 0: die Firmware läuft noch, 1: der
+    ''' Bootloader läuft schon.
     ''' </summary>
     Public Sub boot_firmware(ByVal Projekt As Byte, ByVal Modus As Byte, ByVal Version As Short)
-        Dim Fenster As New Boot
-        Fenster.OpenFileDialog1.FileName = ""
-        If Fenster.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Fenster.Firmware_laden(Fenster.OpenFileDialog1.FileName, Projekt, Modus, Version)
-        End If
-        Fenster.Close()
+        Using Dialog As New OpenFileDialog
+            Dialog.Title = "Firmwaredatei wählen"
+            Dialog.Filter = "Firmware (*.bin)|*.bin|Alle Dateien (*.*)|*.*"
+            If Dialog.ShowDialog() = DialogResult.OK Then
+                Firmware_laden(Dialog.FileName, Projekt, Modus, Version)
+            End If
+        End Using
     End Sub
 
     ''' <summary>
-    ''' Prüft die Datei (Projekt gleich, Version nicht älter als Version), zeigt den Fortschritt,
-    ''' startet im Modus 0 den Bootloader (Com_SLP_BOOT), sendet die Blöcke mit echoUSB_SLR und startet
-    ''' den Regler neu (COM_R_HW). Kehrt erst am Ende zurück.
+    ''' Prüft die Datei (Projekt gleich, Version nicht älter als Version), startet im Modus 0 den
+    ''' Bootloader (Com_SLP_BOOT), sendet die Blöcke mit echoUSB_SLR und startet den Regler neu
+    ''' (COM_R_HW); kehrt erst am Ende zurück. Der Fortschritt steht jedes Mal in einem neuen Fenster,
+    ''' so dass ein zweites Update auch geht, nachdem der Aufrufer dieses Fenster geschlossen hat.
     ''' </summary>
     Public Sub Firmware_laden(ByVal Datei As String, ByVal Projekt As Byte, ByVal Modus As Byte, ByVal Version As Short)
         Dim Abbild() As Byte = IO.File.ReadAllBytes(Datei)
@@ -48,20 +49,22 @@ Partial Public Class Boot
         End If
         Dim Block(Blocklänge - 1) As Byte
         Dim Antwort(3) As UShort
-        Label1.Text = My.Resources.Resource1.Firmwarewirdgeladen
-        ProgressBar1.Maximum = Abbild.Length \ Blocklänge
-        Me.Show()
+        Dim Fenster As New Boot
+        Fenster.Label1.Text = My.Resources.Resource1.Firmwarewirdgeladen
+        Fenster.ProgressBar1.Maximum = Abbild.Length \ Blocklänge
+        Fenster.Show()
         Application.DoEvents()
         If Modus = 0 Then
             LORMETRO_DLL.Com_SLP_BOOT(1)
         End If
-        For b = 0 To ProgressBar1.Maximum - 1
+        For b = 0 To Fenster.ProgressBar1.Maximum - 1
             Array.Copy(Abbild, b * Blocklänge, Block, 0, Blocklänge)
             LORMETRO_DLL.echoUSB_SLR(Block, Antwort)
-            ProgressBar1.Value = b + 1
+            Fenster.ProgressBar1.Value = b + 1
             Application.DoEvents()
         Next
         LORMETRO_DLL.COM_R_HW()
+        Fenster.Close()
     End Sub
 
     Public Sub SpracheWählen(ByRef Sprache_LORMETRO As Byte)
