@@ -1,0 +1,122 @@
+Imports System.Linq
+Imports R = LORMETROCom.My.Resources.Resource1
+
+''' <summary>
+''' Passwortfenster PW und PW_neu (issue 8) über den Geräte-Stand-in, Szenario password.
+''' </summary>
+Public Class PasswortTests
+    Private ReadOnly F As WelbeDor.My.MyProject.MyForms = WelbeDor.My.MyProject.Forms
+
+    ''' <summary>
+    ''' Ein gesperrter Regler mit diesem Passwort, die USB-Verbindung offen wie in start.vb.
+    ''' </summary>
+    Private Sub Gesperrt(ByVal Passwort As String)
+        Environment.SetEnvironmentVariable("FTD2XX_SCENARIO", "password")
+        Environment.SetEnvironmentVariable("FTD2XX_PASSWORD", Passwort)
+        F.LORMETRO.LORMETRO_DLL.USB_Busy_auf_Null()
+        F.LORMETRO.LORMETRO_DLL.OpenUSB()
+    End Sub
+
+    Private Shared Sub Zuruecksetzen()
+        Environment.SetEnvironmentVariable("FTD2XX_SCENARIO", "standard")
+        Environment.SetEnvironmentVariable("FTD2XX_PASSWORD", Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Ein neues PW-Fenster, wie LORMETRO2.Label4_Click es öffnet.
+    ''' </summary>
+    Private Shared Function PW_Fenster() As LORMETROCom.PW
+        Dim PW As New LORMETROCom.PW
+        PW.Show()
+        Return PW
+    End Function
+
+    Private Shared Sub Eingeben(ByVal PW As LORMETROCom.PW, ByVal Text As String)
+        PW.MaskedTextBox1.Text = Text
+        PW.Button1.PerformClick()
+    End Sub
+
+    Private Shared Sub Warten(ByVal Bedingung As Func(Of Boolean))
+        Dim Uhr = Stopwatch.StartNew()
+        While Not Bedingung() AndAlso Uhr.ElapsedMilliseconds < 5000
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    ' Job 3: der Start findet den gesperrten Regler und zeigt LORMETRO2; ein falsches Passwort zählt
+    ' herunter, das richtige öffnet LORMETRO (LORMETRO2.Timer2).
+    <Fact>
+    Public Sub Job3_gesperrter_Regler_richtiges_Passwort_oeffnet_LORMETRO()
+        Environment.SetEnvironmentVariable("FTD2XX_SCENARIO", "password")
+        Environment.SetEnvironmentVariable("FTD2XX_PASSWORD", "geheim")
+        Try
+            F.start.Show()
+            Assert.True(F.LORMETRO2.Visible)
+            Dim PW = PW_Fenster()
+            Eingeben(PW, "falsch")
+            Assert.Equal("1" & R.Fehlversuchnoch & "9" & R.Versucheübrig, PW.Label2.Text)
+            Eingeben(PW, "geheim")
+            Assert.True(PW.IsDisposed)
+            Warten(Function() F.LORMETRO.Visible)
+            Assert.True(F.LORMETRO.Visible)
+            Assert.False(F.LORMETRO2.Visible)
+        Finally
+            If F.LORMETRO.Visible Then F.LORMETRO.Close()
+            If F.LORMETRO2.Visible Then F.LORMETRO2.Close()
+            Zuruecksetzen()
+        End Try
+    End Sub
+
+    ' PW sendet genau acht Bytes: längere Eingaben werden abgeschnitten, kürzere mit Nullen aufgefüllt.
+    <Fact>
+    Public Sub PW_schneidet_auf_acht_Bytes_und_fuellt_mit_Nullen()
+        Try
+            Gesperrt("abcdefgh")
+            Dim PW = PW_Fenster()
+            Eingeben(PW, "abcdefghXYZ")
+            Assert.Equal(2, CInt(PW.PW_richtig()))
+            Gesperrt("abc")
+            PW = PW_Fenster()
+            Eingeben(PW, "abc")
+            Assert.Equal(2, CInt(PW.PW_richtig()))
+        Finally
+            Zuruecksetzen()
+        End Try
+    End Sub
+
+    ' Zehn Versuche: nach neun Fehlversuchen meldet PW den letzten Versuch, der zehnte darf noch
+    ' das richtige Passwort sein.
+    <Fact>
+    Public Sub PW_zaehlt_die_Versuche_bis_zum_letzten()
+        Try
+            Gesperrt("geheim")
+            Dim PW = PW_Fenster()
+            For i = 1 To 8
+                Eingeben(PW, "x")
+                Assert.Equal(i & R.Fehlversuchnoch & (10 - i) & R.Versucheübrig, PW.Label2.Text)
+            Next
+            Eingeben(PW, "x")
+            Assert.Equal("9" & R.FehlversuchletzterVersuch, PW.Label2.Text)
+            Assert.Equal(0, CInt(PW.PW_richtig()))
+            Eingeben(PW, "geheim")
+            Assert.Equal(2, CInt(PW.PW_richtig()))
+        Finally
+            Zuruecksetzen()
+        End Try
+    End Sub
+
+    ' Job 16, soweit ohne Meldung erreichbar: jeder Ausgang von PW_neu.Button1 endet in einer MsgBox.
+    ' Das versteckte Label4 von LORMETRO öffnet das Fenster zum Ändern des Passworts.
+    <Fact>
+    Public Sub Job16_Label4_oeffnet_PW_neu()
+        Environment.SetEnvironmentVariable("FTD2XX_SCENARIO", "standard")
+        F.LORMETRO.LORMETRO_DLL.USB_Busy_auf_Null()
+        F.LORMETRO.LORMETRO_DLL.OpenUSB()
+        F.LORMETRO.COM_C()
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.LORMETRO.Label4, {EventArgs.Empty})
+        Dim N = Application.OpenForms.OfType(Of LORMETROCom.PW_neu)().Single()
+        Assert.Equal(R.PW_Neu_Text, N.Text)
+        N.Close()
+    End Sub
+End Class
