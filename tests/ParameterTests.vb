@@ -16,6 +16,13 @@ Public Class ParameterTests
         F.LORMETRO.LORMETRO_DLL.OpenUSB()
     End Sub
 
+    ''' <summary>
+    ''' Ein Klick auf ein Element eines nicht gezeigten Fensters (LORMETRO läuft im Test nicht).
+    ''' </summary>
+    Public Shared Sub Klicken(ByVal Element As System.Windows.Forms.Control)
+        GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Element, {EventArgs.Empty})
+    End Sub
+
     Private Shared Function Datei(ByVal Inhalt() As Byte, ByVal Endung As String) As String
         Dim Pfad = Path.Combine(Path.GetTempPath(), "parametertest_" & Guid.NewGuid().ToString("N") & Endung)
         File.WriteAllBytes(Pfad, Inhalt)
@@ -39,7 +46,7 @@ Public Class ParameterTests
     Public Sub Job14_Parametersatz_zeigen_laden_und_zurueckschreiben()
         Verbinden("standard")
         F.LORMETRO.COM_C()
-        F.LORMETRO.Button5.PerformClick()
+        Klicken(F.LORMETRO.Button5)
         Dim P = F.Parameter
         Try
             Assert.True(P.Visible)
@@ -49,15 +56,13 @@ Public Class ParameterTests
             For i = 0 To 255
                 Neu(i) = (i * 7 + 3) And 255
             Next
-            Text.Encoding.ASCII.GetBytes("TESTSATZ").CopyTo(Neu, 208)
+            Text.Encoding.ASCII.GetBytes("TESTSATZServo_2X").CopyTo(Neu, 208)
             P.SLC_laden(Datei(Neu, ".slc"))
             Assert.Equal("TESTSATZ", P.Label2.Text)
             P.Parameter_schreiben()
             Assert.Equal(Neu.Take(224), P.RD_Data.Take(224))
             Assert.Equal(Vorher.Skip(224), P.RD_Data.Skip(224))
             Assert.Equal("TESTSATZ", Text.Encoding.ASCII.GetString(F.LORMETRO.Parameterfile, 0, 8))
-            Vorher.CopyTo(P.RD_Data, 0)
-            P.Parameter_schreiben()
         Finally
             P.Close()
         End Try

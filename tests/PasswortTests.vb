@@ -44,15 +44,15 @@ Public Class PasswortTests
         End While
     End Sub
 
-    ' Job 3: der Start findet den gesperrten Regler und zeigt LORMETRO2; ein falsches Passwort zählt
+    ' Job 3: der gesperrte Regler meldet Status 1, start.vb zeigt dann LORMETRO2 (start_Load selbst
+    ' nimmt im Testprozess den Zweig für Dateien der Befehlszeile); ein falsches Passwort zählt
     ' herunter, das richtige öffnet LORMETRO (LORMETRO2.Timer2).
     <Fact>
     Public Sub Job3_gesperrter_Regler_richtiges_Passwort_oeffnet_LORMETRO()
-        Environment.SetEnvironmentVariable("FTD2XX_SCENARIO", "password")
-        Environment.SetEnvironmentVariable("FTD2XX_PASSWORD", "geheim")
         Try
-            F.start.Show()
-            Assert.True(F.LORMETRO2.Visible)
+            Gesperrt("geheim")
+            Assert.Equal(1, CInt(F.LORMETRO.LORMETRO_DLL.Regler_Status()))
+            F.LORMETRO2.Show()
             Dim PW = PW_Fenster()
             Eingeben(PW, "falsch")
             Assert.Equal("1" & R.Fehlversuchnoch & "9" & R.Versucheübrig, PW.Label2.Text)
@@ -114,7 +114,7 @@ Public Class PasswortTests
         F.LORMETRO.LORMETRO_DLL.USB_Busy_auf_Null()
         F.LORMETRO.LORMETRO_DLL.OpenUSB()
         F.LORMETRO.COM_C()
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.LORMETRO.Label4, {EventArgs.Empty})
+        ParameterTests.Klicken(F.LORMETRO.Label4)
         Dim N = Application.OpenForms.OfType(Of LORMETROCom.PW_neu)().Single()
         Assert.Equal(R.PW_Neu_Text, N.Text)
         N.Close()

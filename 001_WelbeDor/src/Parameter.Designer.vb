@@ -59,6 +59,7 @@ Partial Class Parameter
         Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBox1.Size = New System.Drawing.Size(470, 280)
         Me.TextBox1.TabIndex = 2
+        Me.TextBox1.TabStop = False
         '
         'Button1
         '
