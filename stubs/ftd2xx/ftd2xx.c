@@ -199,6 +199,7 @@ static void einheit(Einheit *e, int projekt, unsigned sn, int volt, int ampere, 
     e->phase = phase;
     e->tb_time = 10;
     for (int i = 0; i < 208; i++) e->P[i] = (unsigned char)(i * 7 + sn);
+    e->P[200] = e->optionen; /* Optionsbyte im Parameterspeicher: X schreibt es, S meldet es */
     memcpy(e->P + 208, "Standard", 8);
     memcpy(e->P + 216, "Kurve1\0\0", 8);
     strcpy(e->kurvenname, "Standardkurve");
@@ -439,7 +440,7 @@ static void anfrage(const unsigned char *b, int n)
         daten = 128;
         break;
     case 0x5A: memcpy(e->P, b + 3, L - 3 < 128 ? L - 3 : 128); break;
-    case 0x58: memcpy(e->P + 128, b + 3, L - 3 < 96 ? L - 3 : 96); break;
+    case 0x58: memcpy(e->P + 128, b + 3, L - 3 < 96 ? L - 3 : 96); e->optionen = e->P[200]; break;
     case 0xDA:
     case 0xD8: r[3] = 1; daten = 1; break;
     case 0x4F:
