@@ -67,18 +67,10 @@ Partial Public Class Boot
         Fenster.Close()
     End Sub
 
+    ''' <summary>
+    ''' Wie PW.SpracheWählen: 0 Deutsch, sonst Englisch.
+    ''' </summary>
     Public Sub SpracheWählen(ByRef Sprache_LORMETRO As Byte)
-        My.Settings.Sprache = Sprache_LORMETRO
-        ' 0 selects German; any other value selects English.
-        If My.Settings.Sprache = 0 Then
-            My.Application.ChangeUICulture("de")
-            My.Application.ChangeCulture("de-DE")
-            Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("de-DE")
-        Else
-            My.Application.ChangeUICulture("en")
-            My.Application.ChangeCulture("en-US")
-            Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("en-US")
-
-        End If
+        LORMETRO_DLL.SpracheWählen(Sprache_LORMETRO)
     End Sub
 End Class
