@@ -65,6 +65,7 @@ Public Class ParameterTests
             Assert.Equal("TESTSATZ", Text.Encoding.ASCII.GetString(F.LORMETRO.Parameterfile, 0, 8))
         Finally
             P.Close()
+            Verbinden("standard")
         End Try
     End Sub
 
