@@ -17,6 +17,7 @@
  *  - MUX: Zonen 0 und 1 haben je einen Regler, in den übrigen antwortet der MUX
  *    selbst (Projekt 4).
  *  - Codieren: out[i] = in[i] + Schlüssel(SN, i), Decodieren zieht ihn wieder ab.
+ *  - Optionen: P[200] ist das Optionsbyte (S [16]); X schreibt es mit (codieren.Optionen_richtig_stellen).
  *  - Trace-Kopf (F,4;0): Zweibytewerte LE wie im Status.
  */
 #include <math.h>
