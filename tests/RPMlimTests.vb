@@ -1,0 +1,218 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Reflection
+Imports ZedGraph
+Imports lormetroGraph
+
+' Betriebsbereich (Job 19): RPMlim_kurve aus Expert Button1, die Kennfelder je Reiter, das Modell,
+' die Konturverfolgung, der Polygonschnitt und die Zeilen der .slk-Tracks.
+Public Class RPMlimTests
+
+    Private Shared Function Feld(ByVal f As Object, ByVal Name As String) As Object
+        Return GetType(WelbeDor.RPMlim_kurve).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+    End Function
+
+    Private Shared Function Rufe(ByVal f As Object, ByVal Name As String, ParamArray Args() As Object) As Object
+        Return GetType(WelbeDor.RPMlim_kurve).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Args)
+    End Function
+
+    ' Öffnet den USB wie start_Load und das Fenster wie Expert.Button1 (Optionen aus dem Regler).
+    Private Shared Function Oeffnen() As WelbeDor.RPMlim_kurve
+        Environment.SetEnvironmentVariable("FTD2XX_SCENARIO", "standard")
+        WelbeDor.My.MyProject.Forms.LORMETRO.LORMETRO_DLL.USB_Busy_auf_Null()
+        WelbeDor.My.MyProject.Forms.LORMETRO.LORMETRO_DLL.OpenUSB()
+        Dim ex = WelbeDor.My.MyProject.Forms.Expert
+        ex.Show()
+        ex.Button1.PerformClick()
+        Return WelbeDor.My.MyProject.Forms.RPMlim_kurve
+    End Function
+
+    Private Shared Function Spannungsgrenze(ByVal f As WelbeDor.RPMlim_kurve) As IPointList
+        Return f.zg1.GraphPane.CurveList.First(Function(c) c.Color.ToArgb = Color.LimeGreen.ToArgb).Points
+    End Function
+
+    ' Klickt den Eintrag des Kontextmenüs von zg1, das MyContextMenuBuilder aufbaut.
+    Private Shared Sub Menue(ByVal f As WelbeDor.RPMlim_kurve, ByVal Text As String)
+        Dim m = f.zg1.ContextMenuStrip
+        m.Show(f.zg1, New Point(200, 200))
+        m.Items.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = Text).PerformClick()
+        m.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Job19_Spannungsgrenze_Arbeitspunkt_Tracker_und_mit_Bit16_die_Kennfelder()
+        Dim f = Oeffnen()
+        Dim Optionen = WelbeDor.My.MyProject.Forms.Control.S_K_Option
+        Try
+            Assert.True(f.Visible)
+            f.Timer1_Prog()                                     ' wie LORMETRO.Ring
+            Assert.True(Spannungsgrenze(f).Count > 100)
+            Dim ap = f.zg1.GraphPane.CurveList(0).Points        ' der Arbeitspunkt des Reglers
+            Assert.Equal(1, ap.Count)
+            Assert.Equal(CDbl(Feld(f, "A_RPM_OV_a")), ap(0).X)
+            Assert.Equal(CDbl(Feld(f, "A_Iq_a")), ap(0).Y)
+            Assert.True(ap(0).X > 0)
+            ' Kontextmenü: Cursor ein, dann Arbeitspunkt-Tracker; Leertaste nimmt den Arbeitspunkt auf
+            Menue(f, "Track Cursor")
+            Assert.True(CBool(Feld(f, "kontext_menu_standard_checked")))
+            Menue(f, WelbeDor.My.Resources.Resource1.TrackArbeitspunkt)
+            Assert.False(CBool(Feld(f, "kontext_menu_standard_checked")))
+            Dim Taste = Message.Create(IntPtr.Zero, &H101, New IntPtr(32), IntPtr.Zero)
+            Rufe(f, "ProcessKeyPreview", Taste)
+            Dim Track = CType(Feld(f, "Cursor_Crosshair_ZG"), PointPairList(,))(2, 0)
+            Assert.Equal(1, Track.Count)
+            Assert.Equal(-1, Track(0).Z)
+            Menue(f, WelbeDor.My.Resources.Resource1.TrackLoeschen)
+            Menue(f, WelbeDor.My.Resources.Resource1.TrackArbeitspunkt)
+            f.Close()
+
+            ' Erweiterte Ansicht (Optionsbit 16): jeder Reiter zeigt sein Kennfeld mit Bändern und Farbbalken
+            WelbeDor.My.MyProject.Forms.Control.S_K_Option = Optionen Or CByte(16)
+            f = WelbeDor.My.MyProject.Forms.RPMlim_kurve
+            f.COM_A()
+            f.Show()
+            Assert.True(f.TabControl1.Visible)
+            For k = 1 To 9
+                f.EnableItemComboBox1.SelectedIndex = k
+                Assert.Equal(k + 1, CInt(Feld(f, "is_menu")))
+                Assert.True(f.CheckBox4.Visible And f.CheckBox6.Visible And f.CheckBox7.Visible)
+                f.CheckBox4.Checked = True
+                f.CheckBox6.Checked = True
+                f.CheckBox7.Checked = True
+                f.Timer1_Prog()
+                For Each Seite In {"KL_UND_MKL_Mot_Poly_ZG", "KL_UND_MKL_Gen_Poly_ZG"}
+                    Dim Baender = CType(Feld(f, Seite), PointPairList(,))
+                    Assert.True(Enumerable.Range(0, 102).Count(Function(i) Baender(i, 0).Count > 2) >= 2, f.TabControl1.SelectedTab.Text & " " & Seite)
+                Next
+                Assert.True(f.zg2.Visible And f.zg2.GraphPane.CurveList.Count > 0)
+            Next
+            f.EnableItemComboBox1.SelectedIndex = 0
+            Assert.False(f.CheckBox4.Visible)
+        Finally
+            WelbeDor.My.MyProject.Forms.Control.S_K_Option = Optionen
+            f.Close()
+        End Try
+    End Sub
+
+    ' Mit den Motordaten des Reglers: Wirkungsgrade in 0..1, generatorische Beträge positiv, nichts NaN
+    ' oder unendlich; Verluste symmetrisch im Strom.
+    <Fact>
+    Public Sub Modellfunktionen_Vorzeichen_und_Grenzen()
+        Dim f = Oeffnen()
+        Try
+            f.Timer1_Prog()
+            Dim Eta() As Func(Of Double, Double, Double) = {AddressOf f.F_ETA_Motor_mot_R, AddressOf f.F_ETA_Motor_gen_R, AddressOf f.F_ETA_ecu_mot_R,
+                AddressOf f.F_ETA_ecu_gen_R, AddressOf f.F_ETA_sys_mot_R, AddressOf f.F_ETA_sys_gen_R}
+            Dim Alle As New List(Of Func(Of Double, Double, Double))(Eta)
+            Alle.AddRange({AddressOf f.F_MKL_R, AddressOf f.F_Pmech_mot_R, AddressOf f.F_Pmech_gen_R, AddressOf f.F_Pac_mot_R, AddressOf f.F_Pac_gen_R,
+                AddressOf f.F_Pdc_mot_R, AddressOf f.F_Pdc_gen_R, AddressOf f.F_Pv_mot_R, AddressOf f.F_Pv_ecu_R, AddressOf f.F_Pv_sys_R})
+            For w = 0.0 To 4000 Step 250
+                For iq = -300.0 To 300 Step 25
+                    For Each e In Eta
+                        Assert.InRange(e(w, iq), 0.0, 1.0)
+                    Next
+                    For Each g In Alle
+                        Assert.False(Double.IsNaN(g(w, iq)) Or Double.IsInfinity(g(w, iq)))
+                    Next
+                    Assert.Equal(f.F_Pv_sys_R(w, iq), f.F_Pv_sys_R(w, -iq))
+                    Assert.Equal(f.F_Pv_mot_R(w, iq) + f.F_Pv_ecu_R(w, iq), f.F_Pv_sys_R(w, iq), 6)
+                Next
+            Next
+            ' motorisch: Pmech < Pac < Pdc; generatorisch (iq < 0) die Beträge Pmech > Pac > Pdc > 0
+            Assert.True(0 < f.F_Pmech_mot_R(1000, 50) And f.F_Pmech_mot_R(1000, 50) < f.F_Pac_mot_R(1000, 50) And f.F_Pac_mot_R(1000, 50) < f.F_Pdc_mot_R(1000, 50))
+            Assert.True(f.F_Pmech_gen_R(1000, -50) > f.F_Pac_gen_R(1000, -50) And f.F_Pac_gen_R(1000, -50) > f.F_Pdc_gen_R(1000, -50) And f.F_Pdc_gen_R(1000, -50) > 0)
+            For Each e In Eta
+                Assert.InRange(e(1000, If(e.Method.Name.EndsWith("gen_R"), -50, 50)), 0.5, 0.999)
+            Next
+            Assert.Equal(0, f.F_ETA_Motor_mot_R(1000, -50))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' Die Spannungsgrenze von Hand (R 50 mOhm, Udc 40 V, Id 0): jeder Punkt liegt auf F_MKL_R = Udc, die Kontur
+    ' läuft von -90° bis 90° um den Ursprung und schließt auf der Stromachse bei ±Udc / (√3 R).
+    <Fact>
+    Public Sub Konturverfolgung_schliesst_die_Spannungsgrenze()
+        Dim f = Oeffnen()
+        Try
+            f.Timer1_Prog()
+            f.CheckBox1.Checked = True
+            f.NumericUpDown1.Value = 40
+            f.NumericUpDown2.Value = 50
+            f.NumericUpDown9.Value = 0
+            f.Timer1_Prog()
+            Dim k = Spannungsgrenze(f)
+            Assert.Equal(361, k.Count)
+            For i = 0 To k.Count - 1
+                Assert.Equal(40, f.F_MKL_R(k(i).X * f.NumericUpDown5.Value * Math.PI / 30, k(i).Y), 3)
+            Next
+            Assert.Equal(0, k(0).X, 6)
+            Assert.Equal(0, k(360).X, 6)
+            Assert.Equal(-40 / Math.Sqrt(3) / 0.05, k(0).Y, 3)
+            Assert.Equal(40 / Math.Sqrt(3) / 0.05, k(360).Y, 3)
+        Finally
+            f.CheckBox1.Checked = False
+            f.Close()
+        End Try
+    End Sub
+
+    Private Shared Sub Quadrat(ByVal f As WelbeDor.RPMlim_kurve, ByVal a As Double, ByVal b As Double, ByRef Flaeche As Area)
+        Dim L As Punktlist
+        ReDim L.Punkte(10)
+        ReDim Flaeche.Polygon(4)
+        For Each xy In {(a, a), (b, a), (b, b), (a, b), (a, a)}
+            f.Add_Point_to_Punktliste(New Punkt With {.RPM = xy.Item1, .Iac = xy.Item2}, L)
+        Next
+        f.Create_Area_from_List(L, Flaeche)
+    End Sub
+
+    ' Schnitt der Quadrate 0..10 und 5..15: ein Polygon 5..10; die beiden Randschnittpunkte, der mit dem
+    ' größeren Strom zuerst.
+    <Fact>
+    Public Sub Polygon_Clip_zweier_Quadrate()
+        Using f As New WelbeDor.RPMlim_kurve
+            f.Resize_Areas()
+            Dim A, B, C As Area
+            Quadrat(f, 0, 10, A)
+            Quadrat(f, 5, 15, B)
+            ReDim C.Polygon(4)
+            Dim sp = f.Polygon_Clip(A, B, C)
+            Assert.Equal(1, C.Count)
+            Assert.Equal(5.0, sp(0).RPM)
+            Assert.Equal(10.0, sp(0).Iac)
+            Assert.Equal(10.0, sp(1).RPM)
+            Assert.Equal(5.0, sp(1).Iac)
+            Assert.True(f.Point_in_Poly(C, New Punkt With {.RPM = 7, .Iac = 7}, 100))
+            Assert.False(f.Point_in_Poly(C, New Punkt With {.RPM = 2, .Iac = 2}, 100))
+            Assert.False(f.Point_in_Poly(C, New Punkt With {.RPM = 12, .Iac = 12}, 100))
+        End Using
+    End Sub
+
+    ' Zeilen, wie SLK_save sie schreibt (I, RPM, RPMnorm, Iac, Iacnorm, Tac, ETA, Idc, Pv, Pmech, A|M;), liest
+    ' SLK_laden als Track zurück; "A" markiert Arbeitspunkte (Z = -1), eine leere Zeile -1 pinnt nichts.
+    <Fact>
+    Public Sub Slk_Zeilen_werden_als_Track_gelesen()
+        Dim f = Oeffnen()
+        Dim Pfad = Path.Combine(Path.GetTempPath(), "rpmlim_test.slk")
+        Try
+            File.WriteAllText(Pfad, "-6, 01.01.2025 12:00:00" & vbCrLf & "-5, Kommentar" & vbCrLf & "-4, X.slc Y.slp" & vbCrLf &
+                "-3, W1.509 SLS1.509" & vbCrLf & "-2, 1.0 SN:281" & vbCrLf & "-1, , , , , , , , , , M;" & vbCrLf &
+                "0, 1000.0, 51, 20.0, 51, 1.5, 85.0, 1.0, 2.0, 3.0, M;" & vbCrLf & "1, 2000.0, 102, -30.5, -78, 0.0, , , , , A;" & vbCrLf)
+            f.OpenFileDialog1.FileName = Pfad
+            f.SLK = File.OpenRead(Pfad)
+            Rufe(f, "SLK_laden")
+            Dim t = CType(Feld(f, "Cursor_Crosshair_ZG"), PointPairList(,))
+            Assert.Equal(2, t(2, 0).Count)
+            Assert.Equal(New PointPair(1000, 20), t(2, 0)(0))
+            Assert.Equal(New PointPair(2000, -30.5), t(2, 0)(1))
+            Assert.Equal(0, t(2, 0)(0).Z)
+            Assert.Equal(-1, t(2, 0)(1).Z)
+            Assert.Equal(1.5, t(3, 0)(0).Y)
+            Assert.False(CBool(Feld(f, "kontextlabel_point_pinned")))
+        Finally
+            f.Close()
+            File.Delete(Pfad)
+        End Try
+    End Sub
+End Class
