@@ -198,7 +198,7 @@ Partial Public Class RPMlim_kurve
                     Pv = F_Pv_sys_R(akt_punkt.RPM * A_PolePairs * Math.PI / 30, akt_punkt.Iac)
 
                     ' Loss and efficiency values are written only for points inside MKL_Area.
-                    If Point_in_Poly(MKL_Area, akt_punkt, 100) Then
+                    If (point_pinned Or I >= 0) AndAlso Point_in_Poly(MKL_Area, akt_punkt, 100) Then
                         line_buffer = line_buffer & ETA.ToString("0.0") & ", "
                         line_buffer = line_buffer & Idc.ToString("0.0") & ", "
                         line_buffer = line_buffer & Pv.ToString("0.0") & ", "
