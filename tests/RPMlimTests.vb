@@ -16,16 +16,23 @@ Public Class RPMlimTests
         Return GetType(WelbeDor.RPMlim_kurve).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Args)
     End Function
 
-    ' Öffnet den USB wie start_Load und das Fenster wie Expert.Button1 (Optionen aus dem Regler).
+    ' Verbindet wie start_Load und LORMETRO (USB, Kennung C) und öffnet das Fenster wie Expert.Button1.
     Private Shared Function Oeffnen() As WelbeDor.RPMlim_kurve
         Environment.SetEnvironmentVariable("FTD2XX_SCENARIO", "standard")
         WelbeDor.My.MyProject.Forms.LORMETRO.LORMETRO_DLL.USB_Busy_auf_Null()
         WelbeDor.My.MyProject.Forms.LORMETRO.LORMETRO_DLL.OpenUSB()
+        WelbeDor.My.MyProject.Forms.LORMETRO.COM_C()
         Dim ex = WelbeDor.My.MyProject.Forms.Expert
         ex.Show()
         ex.Button1.PerformClick()
         Return WelbeDor.My.MyProject.Forms.RPMlim_kurve
     End Function
+
+    ' Zwei Durchläufe wie LORMETRO.Ring: der erste nach einem Neuaufbau der Kurven füllt deren Listen noch nicht.
+    Private Shared Sub Takt(ByVal f As WelbeDor.RPMlim_kurve)
+        f.Timer1_Prog()
+        f.Timer1_Prog()
+    End Sub
 
     Private Shared Function Spannungsgrenze(ByVal f As WelbeDor.RPMlim_kurve) As IPointList
         Return f.zg1.GraphPane.CurveList.First(Function(c) c.Color.ToArgb = Color.LimeGreen.ToArgb).Points
@@ -39,38 +46,37 @@ Public Class RPMlimTests
         m.Close()
     End Sub
 
+    ' Expert Button1 mit den Optionen des Reglers (Szenario standard: 0x9D, Bit 16 gesetzt): Spannungsgrenze und
+    ' Arbeitspunkt, der mit dem Regler wandert; Kontextmenü Cursor und Arbeitspunkt-Tracker; jeder Reiter zeigt
+    ' sein Kennfeld mit Bändern und Farbbalken.
     <Fact>
-    Public Sub Job19_Spannungsgrenze_Arbeitspunkt_Tracker_und_mit_Bit16_die_Kennfelder()
+    Public Sub Job19_Betriebsbereich_mit_Spannungsgrenze_Arbeitspunkt_Tracker_und_Kennfeldern()
         Dim f = Oeffnen()
-        Dim Optionen = WelbeDor.My.MyProject.Forms.Control.S_K_Option
         Try
             Assert.True(f.Visible)
-            f.Timer1_Prog()                                     ' wie LORMETRO.Ring
+            Assert.Equal(16, WelbeDor.My.MyProject.Forms.Control.S_K_Option And 16)
+            Takt(f)
             Assert.True(Spannungsgrenze(f).Count > 100)
-            Dim ap = f.zg1.GraphPane.CurveList(0).Points        ' der Arbeitspunkt des Reglers
+            Dim ap = f.zg1.GraphPane.CurveList(0).Points
             Assert.Equal(1, ap.Count)
-            Assert.Equal(CDbl(Feld(f, "A_RPM_OV_a")), ap(0).X)
             Assert.Equal(CDbl(Feld(f, "A_Iq_a")), ap(0).Y)
-            Assert.True(ap(0).X > 0)
-            ' Kontextmenü: Cursor ein, dann Arbeitspunkt-Tracker; Leertaste nimmt den Arbeitspunkt auf
+            Dim x0 = ap(0).X
+            Threading.Thread.Sleep(500)
+            Takt(f)
+            Assert.NotEqual(x0, f.zg1.GraphPane.CurveList(0).Points(0).X)
+            ' Kontextmenü: Cursor ein, dann Arbeitspunkt-Tracker; die Leertaste nimmt den Arbeitspunkt auf
             Menue(f, "Track Cursor")
             Assert.True(CBool(Feld(f, "kontext_menu_standard_checked")))
             Menue(f, WelbeDor.My.Resources.Resource1.TrackArbeitspunkt)
             Assert.False(CBool(Feld(f, "kontext_menu_standard_checked")))
-            Dim Taste = Message.Create(IntPtr.Zero, &H101, New IntPtr(32), IntPtr.Zero)
-            Rufe(f, "ProcessKeyPreview", Taste)
+            Rufe(f, "ProcessKeyPreview", Message.Create(IntPtr.Zero, &H101, New IntPtr(32), IntPtr.Zero))
             Dim Track = CType(Feld(f, "Cursor_Crosshair_ZG"), PointPairList(,))(2, 0)
             Assert.Equal(1, Track.Count)
             Assert.Equal(-1, Track(0).Z)
             Menue(f, WelbeDor.My.Resources.Resource1.TrackLoeschen)
             Menue(f, WelbeDor.My.Resources.Resource1.TrackArbeitspunkt)
-            f.Close()
+            Assert.Equal(0, Track.Count)
 
-            ' Erweiterte Ansicht (Optionsbit 16): jeder Reiter zeigt sein Kennfeld mit Bändern und Farbbalken
-            WelbeDor.My.MyProject.Forms.Control.S_K_Option = Optionen Or CByte(16)
-            f = WelbeDor.My.MyProject.Forms.RPMlim_kurve
-            f.COM_A()
-            f.Show()
             Assert.True(f.TabControl1.Visible)
             For k = 1 To 9
                 f.EnableItemComboBox1.SelectedIndex = k
@@ -79,7 +85,7 @@ Public Class RPMlimTests
                 f.CheckBox4.Checked = True
                 f.CheckBox6.Checked = True
                 f.CheckBox7.Checked = True
-                f.Timer1_Prog()
+                Takt(f)
                 For Each Seite In {"KL_UND_MKL_Mot_Poly_ZG", "KL_UND_MKL_Gen_Poly_ZG"}
                     Dim Baender = CType(Feld(f, Seite), PointPairList(,))
                     Assert.True(Enumerable.Range(0, 102).Count(Function(i) Baender(i, 0).Count > 2) >= 2, f.TabControl1.SelectedTab.Text & " " & Seite)
@@ -89,18 +95,19 @@ Public Class RPMlimTests
             f.EnableItemComboBox1.SelectedIndex = 0
             Assert.False(f.CheckBox4.Visible)
         Finally
-            WelbeDor.My.MyProject.Forms.Control.S_K_Option = Optionen
             f.Close()
         End Try
     End Sub
 
     ' Mit den Motordaten des Reglers: Wirkungsgrade in 0..1, generatorische Beträge positiv, nichts NaN
-    ' oder unendlich; Verluste symmetrisch im Strom.
+    ' oder unendlich, Verluste symmetrisch im Strom. Dann die Spannungsgrenze von Hand (R 50 mOhm, Udc 40 V,
+    ' Id 0): jeder Punkt liegt auf F_MKL_R = Udc, die Kontur läuft von -90° bis 90° um den Ursprung und
+    ' schließt auf der Stromachse bei ±Udc / (√3 R).
     <Fact>
-    Public Sub Modellfunktionen_Vorzeichen_und_Grenzen()
+    Public Sub Modellfunktionen_und_Konturverfolgung_der_Spannungsgrenze()
         Dim f = Oeffnen()
         Try
-            f.Timer1_Prog()
+            Takt(f)
             Dim Eta() As Func(Of Double, Double, Double) = {AddressOf f.F_ETA_Motor_mot_R, AddressOf f.F_ETA_Motor_gen_R, AddressOf f.F_ETA_ecu_mot_R,
                 AddressOf f.F_ETA_ecu_gen_R, AddressOf f.F_ETA_sys_mot_R, AddressOf f.F_ETA_sys_gen_R}
             Dim Alle As New List(Of Func(Of Double, Double, Double))(Eta)
@@ -118,30 +125,19 @@ Public Class RPMlimTests
                     Assert.Equal(f.F_Pv_mot_R(w, iq) + f.F_Pv_ecu_R(w, iq), f.F_Pv_sys_R(w, iq), 6)
                 Next
             Next
-            ' motorisch: Pmech < Pac < Pdc; generatorisch (iq < 0) die Beträge Pmech > Pac > Pdc > 0
+            ' motorisch: 0 < Pmech < Pac < Pdc; generatorisch (iq < 0) die Beträge Pmech > Pac > Pdc > 0
             Assert.True(0 < f.F_Pmech_mot_R(1000, 50) And f.F_Pmech_mot_R(1000, 50) < f.F_Pac_mot_R(1000, 50) And f.F_Pac_mot_R(1000, 50) < f.F_Pdc_mot_R(1000, 50))
             Assert.True(f.F_Pmech_gen_R(1000, -50) > f.F_Pac_gen_R(1000, -50) And f.F_Pac_gen_R(1000, -50) > f.F_Pdc_gen_R(1000, -50) And f.F_Pdc_gen_R(1000, -50) > 0)
             For Each e In Eta
                 Assert.InRange(e(1000, If(e.Method.Name.EndsWith("gen_R"), -50, 50)), 0.5, 0.999)
             Next
             Assert.Equal(0, f.F_ETA_Motor_mot_R(1000, -50))
-        Finally
-            f.Close()
-        End Try
-    End Sub
 
-    ' Die Spannungsgrenze von Hand (R 50 mOhm, Udc 40 V, Id 0): jeder Punkt liegt auf F_MKL_R = Udc, die Kontur
-    ' läuft von -90° bis 90° um den Ursprung und schließt auf der Stromachse bei ±Udc / (√3 R).
-    <Fact>
-    Public Sub Konturverfolgung_schliesst_die_Spannungsgrenze()
-        Dim f = Oeffnen()
-        Try
-            f.Timer1_Prog()
             f.CheckBox1.Checked = True
             f.NumericUpDown1.Value = 40
             f.NumericUpDown2.Value = 50
             f.NumericUpDown9.Value = 0
-            f.Timer1_Prog()
+            Takt(f)
             Dim k = Spannungsgrenze(f)
             Assert.Equal(361, k.Count)
             For i = 0 To k.Count - 1
@@ -204,8 +200,10 @@ Public Class RPMlimTests
             Rufe(f, "SLK_laden")
             Dim t = CType(Feld(f, "Cursor_Crosshair_ZG"), PointPairList(,))
             Assert.Equal(2, t(2, 0).Count)
-            Assert.Equal(New PointPair(1000, 20), t(2, 0)(0))
-            Assert.Equal(New PointPair(2000, -30.5), t(2, 0)(1))
+            Assert.Equal(1000.0, t(2, 0)(0).X)
+            Assert.Equal(20.0, t(2, 0)(0).Y)
+            Assert.Equal(2000.0, t(2, 0)(1).X)
+            Assert.Equal(-30.5, t(2, 0)(1).Y)
             Assert.Equal(0, t(2, 0)(0).Z)
             Assert.Equal(-1, t(2, 0)(1).Z)
             Assert.Equal(1.5, t(3, 0)(0).Y)

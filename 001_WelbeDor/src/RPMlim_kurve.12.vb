@@ -388,6 +388,15 @@ Partial Public Class RPMlim_kurve
 #End Region
 
 #Region "Ereignisse"
+    ' ZedGraph legt das Fenster von zg2 schon im Konstruktor an; wird zg2 in Load verborgen (kein Farbbalken),
+    ' bleibt es unter Mono ohne das Formular als Elternfenster und erscheint später nicht. Neu einhängen.
+    Private Sub RPMlim_kurve_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Dim i As Integer = Controls.GetChildIndex(zg2)
+        Controls.Remove(zg2)
+        Controls.Add(zg2)
+        Controls.SetChildIndex(zg2, i)
+    End Sub
+
     ' Umrissmarker ein/aus
     Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox5.CheckedChanged
         If RPMlim_kurve_geladen = 1 Then Set_Zedgraph_Polygons()
