@@ -335,7 +335,10 @@ Partial Public Class RPMlim_kurve
         Next
     End Sub
 
+    ' Die Strahlen enden auch knapp (0,2 %) innerhalb der Spannungsgrenze (gleicher Ursprung wie F_MKL): so bleibt jeder Ring nach
+    ' dem Schnitt mit MKL_Area bei höchstens 100 Punkten, wie Rahmen sie für die Verlustkennfelder erwartet.
     Private Sub Verlust_Poly(ByVal q As Integer, ByVal f As Func(Of Double, Double, Double))
+        Dim g As Func(Of Double, Double, Double) = Function(w, iq) REF + Max(f(w, iq) - REF, (F_MKL_R(w, iq) / A_UZK - 0.998) * REF)
         TOL = 0.000001
         def_ab = 2
         d_abstand = 2000
@@ -345,7 +348,7 @@ Partial Public Class RPMlim_kurve
         initBOX_Winkel(Eye)
         If REF > Eye.z Then
             fwrite_xy(Eye.x, Eye.y)
-            If q = 1 Then xLOOP(0, 90 * G2R, f) Else xLOOP(270 * G2R, 360 * G2R, f)
+            If q = 1 Then xLOOP(0, 90 * G2R, g) Else xLOOP(270 * G2R, 360 * G2R, g)
         End If
     End Sub
 
