@@ -51,6 +51,7 @@ Public Class RPMlimTests
     ' sein Kennfeld mit Bändern und Farbbalken.
     <Fact>
     Public Sub Job19_Betriebsbereich_mit_Spannungsgrenze_Arbeitspunkt_Tracker_und_Kennfeldern()
+        WelbeDor.My.MySettings.Default.Reset()                  ' Grenzen der Reiter wie beim ersten Start
         Dim f = Oeffnen()
         Try
             Assert.True(f.Visible)
