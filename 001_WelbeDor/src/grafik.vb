@@ -112,7 +112,7 @@ Public Class grafik
     Public Sub trace_laden()
         Dim myPane As GraphPane = zg1.GraphPane
         Dim Namen() As String = {"Spannung [V]", "Drehzahl [rpm]", "Iq [A]", "Id [A]", "Temperatur 1 [°C]", "Temperatur 2 [°C]", "Servosignal [µs]"}
-        Dim Farben() As Color = {Color.Blue, Color.Green, Color.Red, Color.Orange, Color.Brown, Color.Magenta, Color.Black}
+        Dim Farben() As Color = {Color.Blue, Color.Green, Color.Red, Color.Orange, Color.DarkCyan, Color.Magenta, Color.Black}
         Dim Kanal(6) As PointPairList
         Dim pos, n As Integer
         Dim U_Skala, MaxRPM, Amps, Periode, t As Single
