@@ -109,7 +109,7 @@ Public Class Control
     ''' <summary>
     ''' 16 Bit Vorzeichen-Betrag: Bit 15 (Bit 7 des High-Bytes) ist das Vorzeichen.
     ''' </summary>
-    Private Function Vorzeichen_Betrag(ByVal Low As Byte, ByVal High As Byte) As Single
+    Friend Shared Function Vorzeichen_Betrag(ByVal Low As Byte, ByVal High As Byte) As Single
         Vorzeichen_Betrag = (High And 127) * 256 + Low
         If (High And 128) = 128 Then Vorzeichen_Betrag = -Vorzeichen_Betrag
     End Function
@@ -118,7 +118,7 @@ Public Class Control
     ''' Fühlerkennlinie wie in LiveTrace (Rohwert 86 ≈ 25 °C); unter -15 °C gilt der Fühler als
     ''' ungültig und liefert 0.
     ''' </summary>
-    Private Function Temperatur(ByVal Roh As Byte) As Single
+    Friend Shared Function Temperatur(ByVal Roh As Byte) As Single
         Temperatur = -178.4 + 249 * Math.Sqrt(854 / (598 - Roh) - 1)
         If Temperatur < -15 Then Temperatur = 0
     End Function

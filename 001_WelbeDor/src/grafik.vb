@@ -78,22 +78,6 @@ Public Class grafik
     End Function
 
     ''' <summary>
-    ''' Vorzeichen-Betrag wie im Status (Bit 15 = Vorzeichen), wie LiveTrace.
-    ''' </summary>
-    Private Function Wert(ByVal i As Integer) As Single
-        Wert = 256 * (databytearray(i + 1) And 127) + databytearray(i)
-        If (databytearray(i + 1) And 128) = 128 Then Wert = -Wert
-    End Function
-
-    ''' <summary>
-    ''' Temperatur aus dem Rohwert wie LiveTrace; unter -15 °C ungültig (0).
-    ''' </summary>
-    Private Function Temperatur(ByVal Roh As Byte) As Single
-        Temperatur = -178.4 + 249 * Math.Sqrt(854 / (598 - Roh) - 1)
-        If Temperatur < -15 Then Temperatur = 0
-    End Function
-
-    ''' <summary>
     ''' VScaleDisplay aus Projekt und Nennspannung, wie LORMETRO.COM_C sie setzt.
     ''' </summary>
     Private Function VScale(ByVal Projekt As Byte, ByVal Volt As Integer) As Single
@@ -107,7 +91,7 @@ Public Class grafik
     ''' <summary>
     ''' Zeichnet databytearray (0 .. Tracelen-1): Kopf, dann Datensätze zu je 12 Bytes (U, Drehzahl,
     ''' Iq, Id, T1, T2, Servo-µs). Der Lauf endet am ersten Rahmen mit falscher Prüfsumme oder am
-    ''' abgeschnittenen Ende; was davor lag, wird gezeichnet.
+    ''' abgeschnittenen Ende; was davor lag, wird gezeichnet. Skaliert wie der Status (Control).
     ''' </summary>
     Public Sub trace_laden()
         Dim myPane As GraphPane = zg1.GraphPane
@@ -144,11 +128,11 @@ Public Class grafik
                 For r = pos + 3 To pos + databytearray(pos + 1) - 12 Step 12
                     t = n * Periode
                     Kanal(0).Add(t, (databytearray(r) + 256 * databytearray(r + 1)) * U_Skala)
-                    Kanal(1).Add(t, Wert(r + 2) * MaxRPM / 10922)
-                    Kanal(2).Add(t, Wert(r + 4) * Amps / 4096)
-                    Kanal(3).Add(t, Wert(r + 6) * Amps / 4096)
-                    Kanal(4).Add(t, Temperatur(databytearray(r + 8)))
-                    Kanal(5).Add(t, Temperatur(databytearray(r + 9)))
+                    Kanal(1).Add(t, Control.Vorzeichen_Betrag(databytearray(r + 2), databytearray(r + 3)) * MaxRPM / 10922)
+                    Kanal(2).Add(t, Control.Vorzeichen_Betrag(databytearray(r + 4), databytearray(r + 5)) * Amps / 4096)
+                    Kanal(3).Add(t, Control.Vorzeichen_Betrag(databytearray(r + 6), databytearray(r + 7)) * Amps / 4096)
+                    Kanal(4).Add(t, Control.Temperatur(databytearray(r + 8)))
+                    Kanal(5).Add(t, Control.Temperatur(databytearray(r + 9)))
                     Kanal(6).Add(t, databytearray(r + 10) + 256 * databytearray(r + 11))
                     n = n + 1
                 Next
