@@ -309,13 +309,13 @@ Partial Public Class RPMlim_kurve
         RadioButton_PVE5.Checked = My.Settings.RPMlim_kurve_RB_PVE5
         RadioButton_PVE10.Checked = My.Settings.RPMlim_kurve_RB_PVE10
 
-        NumericUpDown_PVE1.Value = My.Settings.RPMlim_kurve_NUD_PVE1
-        NumericUpDown_PVE3.Value = My.Settings.RPMlim_kurve_NUD_PVE3
+        NumericUpDown_PVS1.Value = My.Settings.RPMlim_kurve_NUD_PVS1
+        NumericUpDown_PVS3.Value = My.Settings.RPMlim_kurve_NUD_PVS3
 
-        RadioButton_PVE1.Checked = My.Settings.RPMlim_kurve_RB_PVE1
-        RadioButton_PVE2.Checked = My.Settings.RPMlim_kurve_RB_PVE2
-        RadioButton_PVE5.Checked = My.Settings.RPMlim_kurve_RB_PVE5
-        RadioButton_PVE10.Checked = My.Settings.RPMlim_kurve_RB_PVE10
+        RadioButton_PVS1.Checked = My.Settings.RPMlim_kurve_RB_PVS1
+        RadioButton_PVS2.Checked = My.Settings.RPMlim_kurve_RB_PVS2
+        RadioButton_PVS5.Checked = My.Settings.RPMlim_kurve_RB_PVS5
+        RadioButton_PVS10.Checked = My.Settings.RPMlim_kurve_RB_PVS10
 
         ' This is read from NumericUpDown13 after its saved value was assigned above; moving it
         ' earlier would pick up the designer default.
