@@ -34,6 +34,10 @@ Public Class gaskurven
     ''' </summary>
     Dim Signal1(1536) As UShort
     Public S_Signal1_mF, S_Signal1_mF_alt As Integer
+    ''' <summary>
+    ''' Die Blöcke 0..24 einer .slp-Datei (25·128 Bytes). Nothing: die Kurve kommt aus dem Regler.
+    ''' </summary>
+    Public SLP_Daten() As Byte
     Dim Signal_uS As Integer
 
     Public Sub New()
@@ -42,7 +46,8 @@ Public Class gaskurven
     End Sub
 
     Private Function MyPointValueEvent(ByVal sender As ZedGraphControl, ByVal pane As GraphPane, ByVal curve As CurveItem, ByVal iPt As Integer) As String
-        Throw New NotImplementedException("issue 6")
+        ' Tooltip: Servosignal in µs und Aussteuerung in % des Punktes.
+        Return curve(iPt).X.ToString("f0") & " µs, " & curve(iPt).Y.ToString("f1") & " %"
     End Function
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -182,7 +187,7 @@ Public Class gaskurven
             End If
         Next
         LORMETRO.T1_Tick = 0
-        LORMETRO.LORMETRO_DLL.COM_G(24, DateiBuf)
+        If SLP_Daten Is Nothing Then LORMETRO.LORMETRO_DLL.COM_G(24, DateiBuf) Else Array.Copy(SLP_Daten, 24 * 128, DateiBuf, 3, 128)
 
         ' Byte 4 of block 24 picks the file extension shown in the title.
         If DateiBuf(4) = 161 Or DateiBuf(4) = 0 Then myPane_GK.Title.Text = myPane_GK.Title.Text + ".SLP" Else myPane_GK.Title.Text = myPane_GK.Title.Text + ".DAT"
@@ -248,6 +253,8 @@ Public Class gaskurven
 
     End Sub
     Private Sub Form1_Close(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+        ' Eine Kurve aus einer Datei (Signalkurveneu) speichert ihr Fenster selbst und hat kein Testsignal.
+        If SLP_Daten IsNot Nothing Then Exit Sub
         ' Bounds are saved only in normal state, so a maximized or minimized window doesn't
         ' overwrite the restored size and position.
         If Me.WindowState = FormWindowState.Normal Then
@@ -286,7 +293,7 @@ Public Class gaskurven
         ' %) with bit 15 set.
         For i = 0 To 23
             LORMETRO.T1_Tick = 0
-            LORMETRO.LORMETRO_DLL.COM_G(CByte(i), DateiBuf)
+            If SLP_Daten Is Nothing Then LORMETRO.LORMETRO_DLL.COM_G(CByte(i), DateiBuf) Else Array.Copy(SLP_Daten, i * 128, DateiBuf, 3, 128)
 
             For j As Integer = 0 To 127 Step 2
 

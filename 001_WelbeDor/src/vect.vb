@@ -20,7 +20,8 @@ Public Class vect
     End Sub
 
     Private Function MyPointValueEvent(ByVal sender As ZedGraphControl, ByVal pane As GraphPane, ByVal curve As CurveItem, ByVal iPt As Integer) As String
-        Throw New NotImplementedException("issue 6")
+        ' Tooltip: X- und Y-Wert des Punktes (32767 = äußerer Kreis).
+        Return "X: " & curve(iPt).X.ToString("f0") & "  Y: " & curve(iPt).Y.ToString("f0")
     End Function
 
     Public Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
