@@ -52,7 +52,7 @@ Public Class Signalkurveneu
     End Sub
 
     ''' <summary>
-    ''' servo_anzeigen vor Show, damit Form1_Load die Kurven einträgt (siehe gaskurven).
+    ''' servo_anzeigen vor Show: Form1_Load richtet die Achse nach den Kurvenbits ein (siehe gaskurven).
     ''' </summary>
     Private Sub Kurve_zeigen(ByVal Titel As String)
         servo_anzeigen()
@@ -81,18 +81,20 @@ Public Class Signalkurveneu
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        OpenFileDialog1.InitialDirectory = My.Settings.Signalkurveneu_Verzeichnis
-        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            My.Settings.Signalkurveneu_Verzeichnis = Path.GetDirectoryName(OpenFileDialog1.FileName)
-            Kurve_laden(OpenFileDialog1.FileName)
-        End If
+        If Datei_gewählt(OpenFileDialog1) Then Kurve_laden(OpenFileDialog1.FileName)
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        SaveFileDialog1.InitialDirectory = My.Settings.Signalkurveneu_Verzeichnis
-        If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            My.Settings.Signalkurveneu_Verzeichnis = Path.GetDirectoryName(SaveFileDialog1.FileName)
-            Kurve_speichern(SaveFileDialog1.FileName)
-        End If
+        If Datei_gewählt(SaveFileDialog1) Then Kurve_speichern(SaveFileDialog1.FileName)
     End Sub
+
+    ''' <summary>
+    ''' Zeigt den Dateidialog im Verzeichnis Signalkurveneu_Verzeichnis und merkt sich das gewählte.
+    ''' </summary>
+    Private Function Datei_gewählt(ByVal Dialog As FileDialog) As Boolean
+        Dialog.InitialDirectory = My.Settings.Signalkurveneu_Verzeichnis
+        If Dialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return False
+        My.Settings.Signalkurveneu_Verzeichnis = Path.GetDirectoryName(Dialog.FileName)
+        Return True
+    End Function
 End Class
