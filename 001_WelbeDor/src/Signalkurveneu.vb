@@ -69,6 +69,8 @@ Public Class Signalkurveneu
             Me.Location = My.Settings.Signalkurveneu_position
             Me.WindowState = My.Settings.signalkurveneu_state
         End If
+        ' Ohne Regler gibt es kein aktuelles Servosignal: kein Eintrag in der Legende.
+        zg1.GraphPane.CurveList(My.Resources.Resource1.AktuellesServosignal).Label.IsVisible = False
     End Sub
 
     Private Sub Signalkurveneu_Close(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed

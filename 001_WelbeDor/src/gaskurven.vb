@@ -46,8 +46,10 @@ Public Class gaskurven
     End Sub
 
     Private Function MyPointValueEvent(ByVal sender As ZedGraphControl, ByVal pane As GraphPane, ByVal curve As CurveItem, ByVal iPt As Integer) As String
-        ' Tooltip: Servosignal in µs und Aussteuerung in % des Punktes.
-        Return curve(iPt).X.ToString("f0") & " µs, " & curve(iPt).Y.ToString("f1") & " %"
+        ' Tooltip: Servosignal in µs, auf der Aussteuerung auch deren Wert in %. Die Y-Werte der
+        ' Bänder und der Servomarke sind nur Zeichenlagen.
+        If curve Is myCurveSoll Then Return curve(iPt).X.ToString("f0") & " µs, " & curve(iPt).Y.ToString("f1") & " %"
+        Return curve(iPt).X.ToString("f0") & " µs"
     End Function
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
