@@ -71,7 +71,8 @@ Public Class SignalkurveTests
             Assert.Equal(-35, Stufe(k(Resource1.Feststellbremseaktiv), 1950))
             Assert.Equal(500 / 1023 * 100, Stufe(k(Resource1.Aussteuerung), 1500), 9)
             ' Punkt 0 ist (800, 0), Punkt n das Servosignal 800 + n.
-            Assert.StartsWith("1500 µs", Tooltip(s.zg1, k(Resource1.Aussteuerung), 700))
+            Assert.StartsWith("1500 µs, ", Tooltip(s.zg1, k(Resource1.Aussteuerung), 700))
+            Assert.Equal("1200 µs", Tooltip(s.zg1, k(Resource1.Drehmomentregelung), 2))
             Dim Kopie = Path.Combine(Ordner(), "kopie.slp")
             s.Kurve_speichern(Kopie)
             Assert.Equal(Daten, File.ReadAllBytes(Kopie))
