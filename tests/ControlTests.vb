@@ -81,6 +81,8 @@ Public Class ControlTests
     <Fact>
     Public Sub Statusfenster_fuellt_Labels()
         Verbinden("standard")
+        WelbeDor.My.MySettings.Default.Statusfenster_position = Point.Empty   ' erster Start: Standardgröße
+        Application.SetCompatibleTextRenderingDefault(False)                 ' Textmaße wie unter My.Application
         Dim S = F.Status_Fenster
         S.Show()
         Try
@@ -90,8 +92,13 @@ Public Class ControlTests
             Assert.EndsWith(" rpm ", S.Label13.Text)
             Assert.True(S.Label14.Text.EndsWith(" µsec") Or S.Label14.Text = R.ungültig)
             Assert.True(S.Label9.Text.StartsWith(R.Tracespeichernoch) Or S.Label9.Text.StartsWith(R.Ringpuffermitca))
+            ' Form1_Resize gibt den Werten die Höhe ihrer Beschriftung: zu niedrig zeichnet Mono nichts.
+            For Each L In {S.Label10, S.Label11, S.Label12, S.Label16, S.Label13}
+                Assert.True(L.Height >= L.Font.Height, L.Name & ": " & L.Height & " < " & L.Font.Height)
+            Next
         Finally
             S.Close()
+            Application.SetCompatibleTextRenderingDefault(True)
         End Try
     End Sub
 
