@@ -192,6 +192,7 @@ Public Class RPMlimTests
     Public Sub Slk_Zeilen_werden_als_Track_gelesen()
         Dim f = Oeffnen()
         Dim Pfad = Path.Combine(Path.GetTempPath(), "rpmlim_test.slk")
+        Dim Neu = Path.Combine(Path.GetTempPath(), "track.slk")
         Try
             File.WriteAllText(Pfad, "-6, 01.01.2025 12:00:00" & vbCrLf & "-5, Kommentar" & vbCrLf & "-4, X.slc Y.slp" & vbCrLf &
                 "-3, W1.509 SLS1.509" & vbCrLf & "-2, 1.0 SN:281" & vbCrLf & "-1, , , , , , , , , , M;" & vbCrLf &
@@ -209,9 +210,25 @@ Public Class RPMlimTests
             Assert.Equal(-1, t(2, 0)(1).Z)
             Assert.Equal(1.5, t(3, 0)(0).Y)
             Assert.False(CBool(Feld(f, "kontextlabel_point_pinned")))
+            ' SLK_save schreibt den Track zurück (der Timer bestätigt den Speichern-Dialog): der Punkt mit
+            ' Iac < 0 trägt Idc und ETA der Generatorfunktionen.
+            WelbeDor.My.MySettings.Default.RPMlim_kurve_SLK_Verzeichnis = Path.GetTempPath()
+            File.Delete(Neu)
+            Using Ok As New Timer With {.Interval = 200}
+                AddHandler Ok.Tick, Sub() Application.OpenForms.OfType(Of Form)().Last().AcceptButton?.PerformClick()
+                Ok.Start()
+                f.SLK_save()
+            End Using
+            Dim Zeile = File.ReadAllLines(Neu).First(Function(z) z.StartsWith("1, ")).Split(","c)
+            Dim w = 2000.0 * CDbl(Feld(f, "A_PolePairs")) * Math.PI / 30
+            Dim Inv = Globalization.CultureInfo.InvariantCulture
+            Assert.Equal((f.F_ETA_sys_gen_R(w, -30.5) * 100).ToString("0.0", Inv), Zeile(6).Trim())
+            Assert.Equal(f.F_Pdc_gen_R(w, -30.5).ToString("0.0", Inv), Zeile(7).Trim())
+            Assert.NotEqual("0.0", Zeile(9).Trim())
         Finally
             f.Close()
             File.Delete(Pfad)
+            File.Delete(Neu)
         End Try
     End Sub
 End Class

@@ -181,15 +181,15 @@ Partial Public Class RPMlim_kurve
                     Dim Pmech As Double = 0
                     Dim ETA As Double = 0
 
-                    ' Idc, Pmech and ETA stay 0 unless Iac is positive, while Pv is computed for
-                    ' every point.
+                    ' Idc, Pmech and ETA come from the motor functions for a positive Iac and from
+                    ' the generator functions for a negative one. Pv is computed for every point.
                     If akt_punkt.Iac > 0 Then
                         ' RPM is converted to electrical angular speed in rad/s: 3000 rpm with 4
                         ' pole pairs gives 3000 * 4 * π / 30 ≈ 1256.6.
                         Idc = F_Pdc_mot_R(akt_punkt.RPM * A_PolePairs * Math.PI / 30, akt_punkt.Iac)
                         Pmech = F_Pmech_mot_R(akt_punkt.RPM * A_PolePairs * Math.PI / 30, akt_punkt.Iac)
                         ETA = F_ETA_sys_mot_R(akt_punkt.RPM * A_PolePairs * Math.PI / 30, akt_punkt.Iac) * 100
-                    ElseIf akt_punkt.Iac > 0 Then
+                    ElseIf akt_punkt.Iac < 0 Then
                         Idc = F_Pdc_gen_R(akt_punkt.RPM * A_PolePairs * Math.PI / 30, akt_punkt.Iac)
                         Pmech = F_Pmech_mot_R(akt_punkt.RPM * A_PolePairs * Math.PI / 30, akt_punkt.Iac)
                         ETA = F_ETA_sys_gen_R(akt_punkt.RPM * A_PolePairs * Math.PI / 30, akt_punkt.Iac) * 100
