@@ -3,7 +3,7 @@
  * ("SinusLeistungsSteller") dahinter. Kein echter Treiber, kein echtes Gerät:
  * eine kleine Bibliothek für Linux/Mono, die die D2XX-Funktionen der Declares in
  * 002_LORMETROCom/src/LORMETRO_DLL.vb exportiert und den Regler simuliert
- * (Rahmen, Antworten, Tracespeicher und Szenarien nach /work/shared/DEVICE.md).
+ * (Rahmen, Antworten, Tracespeicher und Szenarien).
  * Jede Antwort wird aus dem Zustand des simulierten Reglers und der Anfrage
  * berechnet. Szenario aus FTD2XX_SCENARIO (standard, password, mux, bootloader,
  * old, slr, none; Vorgabe standard), gelesen bei jedem FT_ListDevices (neues
@@ -11,7 +11,7 @@
  * FTD2XX_PASSWORD (Vorgabe "geheim").
  * Bau: gcc -shared -fPIC -o libftd2xx-stub.so ftd2xx.c -lpthread
  *
- * Festlegungen, die DEVICE.md offen lässt:
+ * Festlegungen dieses Stand-ins:
  *  - T (0x54) mit L >= 5: [3..4] = Iq-Sollwert wie S [7..8] (LE, Bit 15 Vorzeichen),
  *    0 beendet ihn; der nächste Status zeigt ihn als Iq.
  *  - MUX: Zonen 0 und 1 haben je einen Regler, in den übrigen antwortet der MUX
