@@ -179,6 +179,11 @@ Public Class LORMETRO_DLLTests
             Assert.Equal(Neu(k), RD(k))
         Next
         Assert.Equal("Satz2   Kurve2  ", System.Text.Encoding.ASCII.GetString(RD, 208, 16))
+        ' Bei belegter Leitung geben Auf- und Abschließen nach ihren Versuchen auf, statt zu hängen.
+        Global.LORMETROCom.My.MySettings.Default.USB_Busy = 1
+        Assert.True(Threading.Tasks.Task.Run(AddressOf DLL.aufschliessen).Wait(5000))
+        Assert.True(Threading.Tasks.Task.Run(AddressOf DLL.abschliessen).Wait(5000))
+        DLL.USB_Busy_auf_Null()
         DLL.CloseUSB()
     End Sub
 
@@ -218,6 +223,9 @@ Public Class LORMETRO_DLLTests
         Dim RX = Status(DLL)
         Assert.Equal(0, RX(23) + RX(24) * 256)
         DLL.CloseUSB()
+        ' Ohne Gerät scheitert schon der lange Timeout: die Leitung ist danach wieder frei.
+        DLL.TagF_löschen()
+        Assert.Equal(0, CInt(Global.LORMETROCom.My.MySettings.Default.USB_Busy))
     End Sub
 
     <Fact>

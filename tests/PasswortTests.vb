@@ -106,17 +106,29 @@ Public Class PasswortTests
         End Try
     End Sub
 
-    ' Job 16, soweit ohne Meldung erreichbar: jeder Ausgang von PW_neu.Button1 endet in einer MsgBox.
-    ' Das versteckte Label4 von LORMETRO öffnet das Fenster zum Ändern des Passworts.
+    ' Job 16: das versteckte Label4 von LORMETRO öffnet das Fenster zum Ändern des Passworts. Eine
+    ' Änderung meldet PW_Neu_richtig 2, das Aufheben (neues Passwort leer) 1, so wie LORMETRO.Timer2
+    ' es abfragt; jeder Ausgang von Button1 endet in einer MsgBox, die ein Timer schließt.
     <Fact>
-    Public Sub Job16_Label4_oeffnet_PW_neu()
+    Public Sub Job16_Label4_oeffnet_PW_neu_und_aendert_das_Passwort()
         Environment.SetEnvironmentVariable("FTD2XX_SCENARIO", "standard")
         F.LORMETRO.LORMETRO_DLL.USB_Busy_auf_Null()
         F.LORMETRO.LORMETRO_DLL.OpenUSB()
         F.LORMETRO.COM_C()
-        ParameterTests.Klicken(F.LORMETRO.Label4)
-        Dim N = Application.OpenForms.OfType(Of LORMETROCom.PW_neu)().Single()
-        Assert.Equal(R.PW_Neu_Text, N.Text)
-        N.Close()
+        For Each Fall In {Tuple.Create("", "neu", 2), Tuple.Create("neu", "", 1)}
+            ParameterTests.Klicken(F.LORMETRO.Label4)
+            Dim N = Application.OpenForms.OfType(Of LORMETROCom.PW_neu)().Single()
+            Assert.Equal(R.PW_Neu_Text, N.Text)
+            N.MaskedTextBox1.Text = Fall.Item1
+            N.MaskedTextBox2.Text = Fall.Item2
+            N.MaskedTextBox3.Text = Fall.Item2
+            Using Ok As New Timer With {.Interval = 200}
+                AddHandler Ok.Tick, Sub() Application.OpenForms.OfType(Of Form)().Where(Function(m) m.Modal).ToList().ForEach(Sub(m) m.Close())
+                Ok.Start()
+                N.Button1.PerformClick()
+            End Using
+            Assert.True(N.IsDisposed)
+            Assert.Equal(Fall.Item3, CInt(F.LORMETRO.PW_neu.PW_Neu_richtig()))
+        Next
     End Sub
 End Class

@@ -268,7 +268,7 @@ Public Class LORMETRO_DLL
 
                             If Versuche = 10 Then
                                 Übertragungsfehler_Control = 1
-                                MsgBox(My.Resources.Resource1.SeriellesKabelprüfen & vbCrLf & My.Resources.Resource1.USBKabelprüfen & vbCrLf & My.Resources.Resource1.Stromversorgungprüfen, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.Question)
+                                MsgBox(My.Resources.Resource1.SeriellesKabelprüfen & vbCrLf & My.Resources.Resource1.USBKabelprüfen & vbCrLf & My.Resources.Resource1.Stromversorgungprüfen, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground)
                                 Threading.Thread.Sleep(1000)
                             End If
 
@@ -326,7 +326,7 @@ Public Class LORMETRO_DLL
                 My.Settings.USB_Fehler = 0
 
             End If
-            Übertragungsfehler_Control = 0
+            Übertragungsfehler_Control = RX_error
             My.Settings.USB_Busy = 0
 
         Else
@@ -866,7 +866,10 @@ Public Class LORMETRO_DLL
             Dim TXBuffer(256), RXBuffer(256) As Byte
 
             Error1 = FT_SetTimeouts(FT_Handle, 15000, 15000)               'Flash-löschen dauert ca. 8s
-            If Error1 <> 0 Then Exit Sub
+            If Error1 <> 0 Then
+                My.Settings.USB_Busy = 0
+                Exit Sub
+            End If
 
             My.Settings.USB_Busy = 0        ''' Buffer kann nicht abgearbeitet werden
 
@@ -890,9 +893,12 @@ Public Class LORMETRO_DLL
         Dim RXBuffer(256), TXBuffer(256) As Byte
 
         Dim entsperrbyte(255) As Byte         ' <ENTSPERRBYTES_AUFSCHLIESSEN_256>
+        Dim Versuche As Integer
 
+        ' Bei belegter Leitung oder ohne Freigabe (Byte 3 = 0) höchstens 100 Versuche, je 10 ms auseinander
         RXBuffer(3) = 0
-        While RXBuffer(3) = 0
+        While RXBuffer(3) = 0 And Versuche < 100
+            Versuche += 1
 
             Dim a As Short
 
@@ -918,6 +924,7 @@ Public Class LORMETRO_DLL
 
                 DataUSB(TXBuffer, RXBuffer)
             End If
+            If RXBuffer(3) = 0 Then Threading.Thread.Sleep(10)
 
         End While
     End Sub
@@ -926,9 +933,12 @@ Public Class LORMETRO_DLL
         Dim RXBuffer(256), TXBuffer(256) As Byte
 
         Dim entsperrbyte(255) As Byte         ' <ENTSPERRBYTES_ABSCHLIESSEN_256>
+        Dim Versuche As Integer
 
+        ' Bei belegter Leitung oder ohne Freigabe (Byte 3 = 0) höchstens 100 Versuche, je 10 ms auseinander
         RXBuffer(3) = 0
-        While RXBuffer(3) = 0
+        While RXBuffer(3) = 0 And Versuche < 100
+            Versuche += 1
 
             Dim a As Short
 
@@ -953,7 +963,7 @@ Public Class LORMETRO_DLL
 
                 DataUSB(TXBuffer, RXBuffer)
             End If
-
+            If RXBuffer(3) = 0 Then Threading.Thread.Sleep(10)
 
         End While
     End Sub

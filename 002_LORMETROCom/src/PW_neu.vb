@@ -10,6 +10,7 @@ Public Class PW_neu
         ' 18 are filled here.
         Dim aBytearray(), zuv_alt_code(), code_und_zuvor_alt_neu(256) As Byte
         ReDim zuv_alt_code(256)
+        My.Settings.PW_richtig_eingegeben = 0
         If MaskedTextBox2.Text = MaskedTextBox3.Text Then 'neue PW eingaben müssen gleich sein
             'asc_lormetro
             code_und_zuvor_alt_neu(0) = &H21
@@ -70,7 +71,7 @@ Public Class PW_neu
             If zuv_alt_code(3) = &HFF Then
                 ' An empty new password lifts the password protection.
                 If MaskedTextBox2.Text = "" Then
-                    MsgBox(My.Resources.Resource1.Passwortschutzwurdeaufgehoben, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal Or MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Question)
+                    MsgBox(My.Resources.Resource1.Passwortschutzwurdeaufgehoben, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal Or MsgBoxStyle.MsgBoxSetForeground)
                     My.Settings.PW_richtig_eingegeben = 1
                 Else
                     MsgBox(My.Resources.Resource1.Passworterfolgreichgeändert, MsgBoxStyle.Information Or MsgBoxStyle.SystemModal Or MsgBoxStyle.MsgBoxSetForeground)
@@ -89,7 +90,6 @@ Public Class PW_neu
             MaskedTextBox2.Text = ""
             MaskedTextBox3.Text = ""
         End If
-        My.Settings.PW_richtig_eingegeben = 0
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
