@@ -16,6 +16,13 @@ Public Class RPMlimTests
         Return GetType(WelbeDor.RPMlim_kurve).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Args)
     End Function
 
+    ' Die Punkte des Polygons Nr. Index in Polygonliste, über die Punktliste aufgelöst.
+    Private Shared Function Punkte(ByVal f As Object, ByVal Index As Integer) As List(Of Punkt)
+        Dim Poly = CType(Feld(f, "Polygonliste"), Polygonlist).Polygone(Index)
+        Dim Alle = CType(Feld(f, "Punktliste"), Punktlist).Punkte
+        Return Enumerable.Range(1, Poly.Count).Select(Function(j) Alle(Poly.Polygonpunkte(j).bk)).ToList()
+    End Function
+
     ' Verbindet wie start_Load und LORMETRO (USB, Kennung C) und öffnet das Fenster wie Expert.Button1.
     Private Shared Function Oeffnen() As WelbeDor.RPMlim_kurve
         Environment.SetEnvironmentVariable("FTD2XX_SCENARIO", "standard")
@@ -52,9 +59,11 @@ Public Class RPMlimTests
     <Fact>
     Public Sub Job19_Betriebsbereich_mit_Spannungsgrenze_Arbeitspunkt_Tracker_und_Kennfeldern()
         WelbeDor.My.MySettings.Default.Reset()                  ' Grenzen der Reiter wie beim ersten Start
+        WelbeDor.My.MySettings.Default.RPMlim_kurve_NUD_PVS1 = 2000
         Dim f = Oeffnen()
         Try
             Assert.True(f.Visible)
+            Assert.Equal(2000D, f.NumericUpDown_PVS1.Value)
             Assert.Equal(16, WelbeDor.My.MyProject.Forms.Control.S_K_Option And 16)
             Takt(f)
             Assert.True(Spannungsgrenze(f).Count > 100)
@@ -93,6 +102,11 @@ Public Class RPMlimTests
                 Next
                 Assert.True(f.zg2.Visible And f.zg2.GraphPane.CurveList.Count > 0)
             Next
+            ' Wirkungsgrad Motor, Stufe 10: die Obergrenze 37 über der Untergrenze 30 rastet auf 40.
+            f.EnableItemComboBox1.SelectedIndex = 1
+            f.NumericUpDown_EM2.Value = 30
+            f.NumericUpDown_EM1.Value = 37
+            Assert.Equal(40D, f.NumericUpDown_EM1.Value)
             f.EnableItemComboBox1.SelectedIndex = 0
             Assert.False(f.CheckBox4.Visible)
         Finally
@@ -154,6 +168,30 @@ Public Class RPMlimTests
         End Try
     End Sub
 
+    ' Die Benutzergrenze schließt ihren Ring auch, wenn die Batterie-Hoch-Abregelung die kleinste ist, und
+    ' ein neu geladenes Stromprofil ersetzt die Polygone des alten, statt sie anzuhäufen.
+    <Fact>
+    Public Sub Benutzergrenze_geschlossen_und_Stromprofil_neu_geladen()
+        Dim f = Oeffnen()
+        Try
+            Takt(f)
+            For Each Wert In {Tuple.Create("A_Tmax_DR", 40), Tuple.Create("A_UBattLow_DR", 50), Tuple.Create("A_UBattMax_DR", 30)}
+                GetType(WelbeDor.RPMlim_kurve).GetField(Wert.Item1, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, CByte(Wert.Item2))
+            Next
+            Rufe(f, "F_UserMax")
+            Dim Ring = Punkte(f, CType(Feld(f, "UserMax_Area"), Area).Polygon(1))
+            Assert.Equal(Ring.First(), Ring.Last())
+            Dim Basis = CInt(Feld(f, "Polygonlist_Count_Profile"))
+            For n = 1 To 2
+                WelbeDor.My.MyProject.Forms.Signalkurveneu.RPMlim_kurve_aktualisieren = 1
+                Takt(f)
+            Next
+            Assert.Equal(Basis, CInt(Feld(f, "Polygonlist_Count_Profile")))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     Private Shared Sub Quadrat(ByVal f As WelbeDor.RPMlim_kurve, ByVal a As Double, ByVal b As Double, ByRef Flaeche As Area)
         Dim L As Punktlist
         ReDim L.Punkte(10)
@@ -183,6 +221,34 @@ Public Class RPMlimTests
             Assert.True(f.Point_in_Poly(C, New Punkt With {.RPM = 7, .Iac = 7}, 100))
             Assert.False(f.Point_in_Poly(C, New Punkt With {.RPM = 2, .Iac = 2}, 100))
             Assert.False(f.Point_in_Poly(C, New Punkt With {.RPM = 12, .Iac = 12}, 100))
+            ' Ein Quadrat ganz im anderen hat keine Randschnittpunkte: sein Polygon trägt auch keine.
+            Quadrat(f, 2, 4, B)
+            f.Polygon_Clip(A, B, C)
+            Assert.Null(CType(Feld(f, "Polygonliste"), Polygonlist).Polygone(C.Polygon(1)).Schnittpunkte)
+            ' Eine Fläche aus zwei Polygonen enthält die Punkte beider.
+            Dim L As Punktlist
+            ReDim L.Punkte(10)
+            For Each xy In {(20, 20), (30, 20), (30, 30), (20, 30), (20, 20)}
+                f.Add_Point_to_Punktliste(New Punkt With {.RPM = xy.Item1, .Iac = xy.Item2}, L)
+            Next
+            f.Create_Area_from_List(L, A)
+            Assert.True(f.Point_in_Poly(A, New Punkt With {.RPM = 5, .Iac = 5}, 100))
+            Assert.True(f.Point_in_Poly(A, New Punkt With {.RPM = 25, .Iac = 25}, 100))
+            Assert.False(f.Point_in_Poly(A, New Punkt With {.RPM = 15, .Iac = 15}, 100))
+            ' Ein Kreis aus 600 Punkten bleibt ganz, wenn die Polygonliste über ihre 1000 Plätze wächst.
+            ReDim L.Punkte(700)
+            For i = 0 To 600
+                f.Add_Point_to_Punktliste(New Punkt With {.RPM = 100 + 50 * Math.Cos(i * Math.PI / 300), .Iac = 50 * Math.Sin(i * Math.PI / 300)}, L)
+            Next
+            Dim Kreis As Area
+            ReDim Kreis.Polygon(4)
+            f.Create_Area_from_List(L, Kreis)
+            For n = 1 To 1000
+                Dim D As New Area
+                Quadrat(f, 0, 1, D)
+            Next
+            Assert.Equal(601, Punkte(f, Kreis.Polygon(1)).Count)
+            Assert.True(f.Point_in_Poly(Kreis, New Punkt With {.RPM = 100, .Iac = 0}, 100))
         End Using
     End Sub
 

@@ -426,7 +426,7 @@ Partial Public Class RPMlim_kurve
         Add_Point_to_Punktliste(Punkt1, TempPunktliste1)
         Add_Point_to_Punktliste(Punkt1, TempPunktliste2)
         Punkt1.RPM = 0
-        Punkt1.Iac = A_Amps * A_MotorLim / 4095.0R * T_limit_DR / 64.0
+        Punkt1.Iac = A_Amps * A_MotorLim / 4095.0R * Math.Min(Tmax_DR, T_limit_DR) / 64.0
         Add_Point_to_Punktliste(Punkt1, TempPunktliste1)
         Add_Point_to_Punktliste(Punkt1, TempPunktliste2)
 

@@ -324,17 +324,19 @@ Partial Public Class RPMlim_kurve
 
             ' The status box is checked first, so a click on it drags the box even when a curve
             ' point lies near.
-            If myPane_AP.FindNearestObject(mousePt, zg1.CreateGraphics, objs, stato) Then
+            Using g As Graphics = zg1.CreateGraphics
+                If myPane_AP.FindNearestObject(mousePt, g, objs, stato) Then
 
-                If TypeOf (objs) Is ZedGraph.TextObj Then 'Statusfenster Verschieben
-                    If CType(objs, TextObj).Tag = "Statusfenster" Then
-                        statusfenster_Drag = True
-                        ' Returning True tells ZedGraph the click is handled, so it does not start
-                        ' its own zoom or pan.
-                        Return True
+                    If TypeOf (objs) Is ZedGraph.TextObj Then 'Statusfenster Verschieben
+                        If CType(objs, TextObj).Tag = "Statusfenster" Then
+                            statusfenster_Drag = True
+                            ' Returning True tells ZedGraph the click is handled, so it does not start
+                            ' its own zoom or pan.
+                            Return True
+                        End If
                     End If
                 End If
-            End If
+            End Using
 
             ' Point dragging needs at least one tracker point and free-cursor tracking switched
             ' on.

@@ -352,6 +352,7 @@ Partial Public Class RPMlim_kurve
 
     Private Sub stromprofile_laden()
         Punktliste.Count = 0
+        Polygonliste.Count = 0
         Stromprofilpos_Area.Count = 0
         Stromprofilpos2_Area.Count = 0
         stromprofilneg2_Area.Count = 0
@@ -430,11 +431,13 @@ Partial Public Class RPMlim_kurve
             Add_Point_to_Punktliste(Temp_Punkt, TempPunktliste2)
         Next i
         ' Adds an extra point to the extended list, with the last generating point's current at
-        ' 100 times its speed. This stretches that area far past maxRPM: a speed byte of 255 with
+        ' 100 times its speed, unless the profile is empty. This stretches that area far past maxRPM: a speed byte of 255 with
         ' A_maxRPM 5100 gives 510000 rpm.
-        Temp_Punkt.RPM = data(((j - 1) * 2) + 5 + 64) * RPM_ZW * 100
-        Temp_Punkt.Iac = -(data(((j - 1) * 2) + 1 + 5 + 64)) * I_ZW
-        Add_Point_to_Punktliste(Temp_Punkt, TempPunktliste2)
+        If j > 0 Then
+            Temp_Punkt.RPM = data(((j - 1) * 2) + 5 + 64) * RPM_ZW * 100
+            Temp_Punkt.Iac = -(data(((j - 1) * 2) + 1 + 5 + 64)) * I_ZW
+            Add_Point_to_Punktliste(Temp_Punkt, TempPunktliste2)
+        End If
 
         Create_Area_from_List(TempPunktliste1, stromprofilneg_Area)
 
@@ -464,9 +467,11 @@ Partial Public Class RPMlim_kurve
             Add_Point_to_Punktliste(Temp_Punkt, TempPunktliste1)
             Add_Point_to_Punktliste(Temp_Punkt, TempPunktliste2)
         Next i
-        Temp_Punkt.RPM = data(((j - 1) * 2) + 5 + 64) * RPM_ZW * 100
-        Temp_Punkt.Iac = -(data(((j - 1) * 2) + 1 + 5 + 64)) * I_ZW
-        Add_Point_to_Punktliste(Temp_Punkt, TempPunktliste2)
+        If j > 0 Then
+            Temp_Punkt.RPM = data(((j - 1) * 2) + 5 + 64) * RPM_ZW * 100
+            Temp_Punkt.Iac = -(data(((j - 1) * 2) + 1 + 5 + 64)) * I_ZW
+            Add_Point_to_Punktliste(Temp_Punkt, TempPunktliste2)
+        End If
 
         Create_Area_from_List(TempPunktliste1, stromprofilneg2_Area)
 

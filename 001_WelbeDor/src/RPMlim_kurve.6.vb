@@ -43,7 +43,7 @@ Partial Public Class RPMlim_kurve
             ReDim Preserve Polygonliste.Polygone(Polygonliste.Polygone.Length + 1000)
 
             For i = 0 To Polygonliste.Polygone.Length - 1
-                ReDim Preserve Polygonliste.Polygone(i).Polygonpunkte(512)
+                If Polygonliste.Polygone(i).Polygonpunkte Is Nothing Then ReDim Preserve Polygonliste.Polygone(i).Polygonpunkte(512)
             Next
         End If
         If TPLISTE.Count >= (Polygonliste.Polygone(Polygonliste.Count).Polygonpunkte.Length - 1) Then ReDim Preserve Polygonliste.Polygone(Polygonliste.Count).Polygonpunkte(TPLISTE.Count + 100)
@@ -279,6 +279,7 @@ Partial Public Class RPMlim_kurve
             kk = 0
             sp2_index = 0
             sp3_index = 0
+            WKL_SP2_Index = 0
             ' Both returned points are reset for every result polygon, so the caller gets the
             ' values of the last one. With more than one result polygon they stay at (0, 0).
             Schnittpunkte(0).RPM = 0
@@ -348,7 +349,7 @@ Partial Public Class RPMlim_kurve
 
             Create_Area_from_List(TempPunktliste2, AusgangsArea)
 
-            ' WKL_SP2_Index is a form field and keeps its value between calls. The polygon records
+            ' WKL_SP2_Index is set above only for a polygon with marked points. The polygon records
             ' positions 1 and WKL_SP2_Index of its points as its two intersection points.
             If Polygons.Count = 1 And WKL_SP2_Index > 0 Then
                 ReDim Polygonliste.Polygone(AusgangsArea.Polygon(AusgangsArea.Count)).Schnittpunkte(1)
@@ -396,6 +397,7 @@ Partial Public Class RPMlim_kurve
 
                 Polylist.Add(p)
             Next
+            If ClipperLib.Clipper.PointInPolygon(cp, Polylist) <> 0 Then Return True
 
         Next
 

@@ -490,19 +490,20 @@ Partial Public Class RPMlim_kurve
             If SaveFileDialog1.FileName <> "" Then
                 myStream = SaveFileDialog1.OpenFile
 
-                ' FilterIndex is 1-based and follows the order of the filter string above.
-                Select Case SaveFileDialog1.FilterIndex
-                    Case 1
-                        mBitmap.Save(myStream, System.Drawing.Imaging.ImageFormat.Jpeg)
-                    Case 2
-                        mBitmap.Save(myStream, System.Drawing.Imaging.ImageFormat.Bmp)
-                    Case 3
-                        mBitmap.Save(myStream, System.Drawing.Imaging.ImageFormat.Png)
-                End Select
-
-                myStream.Close()
+                Using myStream
+                    ' FilterIndex is 1-based and follows the order of the filter string above.
+                    Select Case SaveFileDialog1.FilterIndex
+                        Case 1
+                            mBitmap.Save(myStream, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        Case 2
+                            mBitmap.Save(myStream, System.Drawing.Imaging.ImageFormat.Bmp)
+                        Case 3
+                            mBitmap.Save(myStream, System.Drawing.Imaging.ImageFormat.Png)
+                    End Select
+                End Using
             End If
         End If
+        mBitmap.Dispose()
 
     End Sub
 

@@ -346,9 +346,9 @@ Partial Public Class RPMlim_kurve
         LORMETRO.T1_Tick = 0
         LORMETRO.LORMETRO_DLL.COM_G(CByte(24), Servo_buffer)
         If (Servo_buffer(4) = 161 Or Servo_buffer(4) = 0) Then
-            vergleichsstring = vergleichsstring & ".slp "
+            vergleichsstring = vergleichsstring & ".slp"
         Else
-            vergleichsstring = vergleichsstring & ".dat "
+            vergleichsstring = vergleichsstring & ".dat"
         End If
 
         ' Each data row is "index, RPM, RPM norm, Iac, Iac norm, torque, ETA, Idc, Pv, Pmech,
@@ -433,11 +433,11 @@ Partial Public Class RPMlim_kurve
                         Dummy_point = 0
                     ElseIf (bw(pz + 1) = Asc("4")) Then
                         ' Skips the four characters "-4, " and collects the rest of the line up to
-                        ' LF, including any CR.
+                        ' LF, leaving out a CR.
                         pz = pz + 4
                         vergleich_string = ""
                         While bw(pz) <> Asc(vbLf)
-                            vergleich_string = vergleich_string & Chr(bw(pz))
+                            If bw(pz) <> Asc(vbCr) Then vergleich_string = vergleich_string & Chr(bw(pz))
                             pz = pz + 1
                         End While
                     Else

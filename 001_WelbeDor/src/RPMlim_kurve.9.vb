@@ -124,25 +124,26 @@ Partial Public Class RPMlim_kurve
 
 #Region "Mech"
     ''' <summary>
-    ''' Upper mechanical bound. Each assignment to Value below raises ValueChanged again whenever
-    ''' the value actually differs. This handler then re-enters with the new value, and the chain
-    ''' ends once a pass changes nothing.
+    ''' Upper mechanical bound. The new value is worked out first and assigned once; when it
+    ''' differs, ValueChanged re-enters this handler with it, and that pass changes nothing.
     ''' </summary>
     Private Sub NumericUpDown_EM1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown_EM1.ValueChanged
         ' Until the form sets this flag to 1, values put into the controls are taken as they are,
         ' with no clamping, no step snapping and no redraw.
         If RPMlim_kurve_geladen = 1 Then
             ' Keeps the upper bound strictly above the lower one before snapping.
-            If NumericUpDown_EM1.Value <= NumericUpDown_EM2.Value Then NumericUpDown_EM1.Value = NumericUpDown_EM2.Value + 1
+            Dim Wert As Decimal = NumericUpDown_EM1.Value
+            If Wert <= NumericUpDown_EM2.Value Then Wert = NumericUpDown_EM2.Value + 1
 
             ' Integer division snaps down to a multiple of the step, so 137 with step 10 becomes
             ' 130. A zero Schrittweite makes this division throw.
-            NumericUpDown_EM1.Value = (Convert.ToInt32(NumericUpDown_EM1.Value) \ Schrittweite) * Schrittweite
+            Wert = (Convert.ToInt32(Wert) \ Schrittweite) * Schrittweite
             ' Snapping down can close the gap or even drop below the lower bound; in that case the
             ' gap is set to exactly one step. With lower 130, upper 137 and step 10, snapping
             ' gives 130 and a gap of 0, so upper becomes 140. The result is aligned to the step
             ' only if the lower bound already is.
-            If Schrittweite >= (NumericUpDown_EM1.Value - NumericUpDown_EM2.Value) Then NumericUpDown_EM1.Value = NumericUpDown_EM2.Value + Schrittweite
+            If Schrittweite >= (Wert - NumericUpDown_EM2.Value) Then Wert = NumericUpDown_EM2.Value + Schrittweite
+            NumericUpDown_EM1.Value = Wert
 
             ' A step size is offered only when the gap is at least that large. A gap of 1 allows
             ' only 1, 2 to 4 allows 1 and 2, 5 to 9 adds 5, and 10 or more allows all four.
@@ -298,11 +299,13 @@ Partial Public Class RPMlim_kurve
     ''' </summary>
     Private Sub NumericUpDown_EE1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown_EE1.ValueChanged
         If RPMlim_kurve_geladen = 1 Then
-            If NumericUpDown_EE1.Value <= NumericUpDown_EE2.Value Then NumericUpDown_EE1.Value = NumericUpDown_EE2.Value + 1
+            Dim Wert As Decimal = NumericUpDown_EE1.Value
+            If Wert <= NumericUpDown_EE2.Value Then Wert = NumericUpDown_EE2.Value + 1
 
 
-            NumericUpDown_EE1.Value = (Convert.ToInt32(NumericUpDown_EE1.Value) \ Schrittweite) * Schrittweite
-            If Schrittweite >= (NumericUpDown_EE1.Value - NumericUpDown_EE2.Value) Then NumericUpDown_EE1.Value = NumericUpDown_EE2.Value + Schrittweite
+            Wert = (Convert.ToInt32(Wert) \ Schrittweite) * Schrittweite
+            If Schrittweite >= (Wert - NumericUpDown_EE2.Value) Then Wert = NumericUpDown_EE2.Value + Schrittweite
+            NumericUpDown_EE1.Value = Wert
 
             If (NumericUpDown_EE1.Value - NumericUpDown_EE2.Value) < 2 Then
                 RadioButton_EE10.Enabled = False
@@ -442,10 +445,12 @@ Partial Public Class RPMlim_kurve
     ''' </summary>
     Private Sub NumericUpDown_ES1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown_ES1.ValueChanged
         If RPMlim_kurve_geladen = 1 Then
-            If NumericUpDown_ES1.Value <= NumericUpDown_ES2.Value Then NumericUpDown_ES1.Value = NumericUpDown_ES2.Value + 1
+            Dim Wert As Decimal = NumericUpDown_ES1.Value
+            If Wert <= NumericUpDown_ES2.Value Then Wert = NumericUpDown_ES2.Value + 1
 
-            NumericUpDown_ES1.Value = (Convert.ToInt32(NumericUpDown_ES1.Value) \ Schrittweite) * Schrittweite
-            If Schrittweite >= (NumericUpDown_ES1.Value - NumericUpDown_ES2.Value) Then NumericUpDown_ES1.Value = NumericUpDown_ES2.Value + Schrittweite
+            Wert = (Convert.ToInt32(Wert) \ Schrittweite) * Schrittweite
+            If Schrittweite >= (Wert - NumericUpDown_ES2.Value) Then Wert = NumericUpDown_ES2.Value + Schrittweite
+            NumericUpDown_ES1.Value = Wert
 
             If (NumericUpDown_ES1.Value - NumericUpDown_ES2.Value) < 2 Then
                 RadioButton_ES10.Enabled = False
