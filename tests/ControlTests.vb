@@ -96,6 +96,9 @@ Public Class ControlTests
             For Each L In {S.Label10, S.Label11, S.Label12, S.Label16, S.Label13}
                 Assert.True(L.Height >= L.Font.Height, L.Name & ": " & L.Height & " < " & L.Font.Height)
             Next
+            ' Bei 800x400 (Schrift 15,25 pt) liegen die Fehlerzeilen untereinander, nicht übereinander.
+            S.Size = New Size(800, 400)
+            Assert.True(S.Label5.Bottom <= S.Label6.Top, S.Label5.Bottom & " > " & S.Label6.Top)
         Finally
             S.Close()
             Application.SetCompatibleTextRenderingDefault(True)

@@ -71,7 +71,7 @@ Public Class Status_Fenster
 
         ' The fault and memory lines use the smaller font and sit below the measurement rows.
         Label5.Font = New Font("Courier New", font_size_min, FontStyle.Bold)
-        Label5.Location = New Point(24, 127 + 6 * font_size * 1.4 + 0 * font_size_min * 1.3)
+        Label5.Location = New Point(24, 127 + 5 * font_size * 1.4 + 0 * font_size_min * 1.3)
         Label6.Font = New Font("Courier New", font_size_min, FontStyle.Bold)
         Label6.Location = New Point(24, 145 + 5 * font_size * 1.4 + 1 * font_size_min * 1.3)
         Label7.Font = New Font("Courier New", font_size_min, FontStyle.Bold)
