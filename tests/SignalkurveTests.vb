@@ -172,6 +172,13 @@ Public Class SignalkurveTests
             Assert.False(File.Exists("T:\vect\vector.dat"))
             Assert.Equal(9, Pfeile.Count)
             Assert.All(Pfeile, Sub(p) Assert.Equal(20000, p.Location.Y2))
+            ' Zwei Sätze, Ziel (-10000, -20000) im Zweierkomplement: zwei Pfeile in den negativen Quadranten.
+            Dim Negativ As Byte() = {0, 0, 0, 0, &HF0, &HD8, &HE0, &HB1, 3}
+            File.WriteAllBytes("T:\vect\vector.dat", Negativ.Concat(Negativ).ToArray())
+            v.Timer1_prog()
+            Pfeile = v.zg1.GraphPane.GraphObjList.OfType(Of ArrowObj)().ToList()
+            Assert.Equal(2, Pfeile.Count)
+            Assert.All(Pfeile, Sub(p) Assert.Equal(-20000, p.Location.Y2))
         Finally
             Environment.CurrentDirectory = Vorher
             v.Close()

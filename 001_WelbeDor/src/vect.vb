@@ -207,7 +207,8 @@ Public Class vect
     Sub COM_VECT()
         Dim myParaArr(256) As Byte
         LORMETRO.LORMETRO_DLL.Com_VECT(myParaArr)
-        ' When myParaArr(1) is 8 or less, every value keeps what the previous call left.
+        ' When myParaArr(1) is 8 or less, every value keeps what the previous call left, and the
+        ' scale below is worked out from those values again.
         If myParaArr(1) > 8 Then
 
             V_MaxRPM = myParaArr(3) + myParaArr(4) * 256
@@ -259,14 +260,14 @@ Public Class vect
             V_AR = V_Up + V_IQR
             V_BR = V_IDR
             V_UR = Math.Sqrt(V_AR ^ 2 + V_BR ^ 2)
-            ' Scales the longest of U1, UR and |Up| to 32767, the outer circle. When all three are
-            ' zero, V_Scale keeps whatever Timer1_prog last left in it.
-            If V_U1 <> 0 Then V_Scale = &H7FFF / V_U1
-            If (V_UR > V_U1) And (V_UR <> 0) Then
-                V_Scale = &H7FFF / V_UR
-            ElseIf (Math.Abs(V_Up) > V_U1) And (V_Up <> 0) Then
-                V_Scale = &H7FFF / Math.Abs(V_Up)
-            End If
+        End If
+        ' Scales the longest of U1, UR and |Up| to 32767, the outer circle. When all three are
+        ' zero, V_Scale keeps whatever Timer1_prog last left in it.
+        If V_U1 <> 0 Then V_Scale = &H7FFF / V_U1
+        If (V_UR > V_U1) And (V_UR <> 0) Then
+            V_Scale = &H7FFF / V_UR
+        ElseIf (Math.Abs(V_Up) > V_U1) And (V_Up <> 0) Then
+            V_Scale = &H7FFF / Math.Abs(V_Up)
         End If
 
     End Sub
@@ -292,7 +293,7 @@ Public Class vect
                 ' passes; it is deleted and leaves the plot empty.
                 If FileLen("T:\vect\vector.dat") Mod 9 = 0 Then
                     ' A failure while opening or reading is swallowed before Delete is reached, so
-                    ' the file stays and is tried again on the next call.
+                    ' the file stays, is closed again and is tried again on the next call.
                     Try
                         lesedatei3 = System.IO.File.Open("T:\vect\vector.dat", IO.FileMode.Open)
                         lesedatei3.Read(databytearray, 0, FileLen("T:\vect\vector.dat"))
@@ -307,20 +308,24 @@ Public Class vect
                         Dim arrow_z As Int16
                         arrow_z = 0
                         While (arrow_z < Länge)
-                            ' Each pass of this loop draws nine records, which is 81 bytes. The
-                            ' While test is checked only between passes, not between records.
+                            ' Each pass of this loop draws up to nine records, which is 81 bytes; it
+                            ' stops at the end of the file's records.
                             For i As Integer = 0 To 8
-                                ' A record is 9 bytes: x1, y1, x2 and y2 as 16-bit values with the
-                                ' low byte first, then the colour byte. The values are not
-                                ' sign-extended, so FF FF gives 65535, not -1.
+                                If arrow_z >= Länge Then Exit While
+                                ' A record is 9 bytes: x1, y1, x2 and y2 as signed 16-bit values with
+                                ' the low byte first, then the colour byte. FF FF gives -1.
                                 TX1 = databytearray(1 + arrow_z)
                                 TX1 = (TX1 << 8) + databytearray(0 + arrow_z)
+                                If (TX1 > 32767) Then TX1 = TX1 - 65536
                                 TY1 = databytearray(3 + arrow_z)
                                 TY1 = (TY1 << 8) + databytearray(2 + arrow_z)
+                                If (TY1 > 32767) Then TY1 = TY1 - 65536
                                 TX2 = databytearray(5 + arrow_z)
                                 TX2 = (TX2 << 8) + databytearray(4 + arrow_z)
+                                If (TX2 > 32767) Then TX2 = TX2 - 65536
                                 TY2 = databytearray(7 + arrow_z)
                                 TY2 = (TY2 << 8) + databytearray(6 + arrow_z)
+                                If (TY2 > 32767) Then TY2 = TY2 - 65536
                                 farbe1 = databytearray(8 + arrow_z)
                                 arrow_z += 9
                                 zeiger(TX1, TY1, TX2, TY2, farbe1)
@@ -330,6 +335,7 @@ Public Class vect
                     Catch ex As Exception
 
                     Finally
+                        If lesedatei3 IsNot Nothing Then lesedatei3.Close()
                     End Try
                 End If
             ElseIf System.IO.File.Exists("C:\vect\vector.dat") Then
@@ -347,14 +353,19 @@ Public Class vect
                         arrow_z = 0
                         While (arrow_z < Länge)
                             For i As Integer = 0 To 8
+                                If arrow_z >= Länge Then Exit While
                                 TX1 = databytearray(1 + arrow_z)
                                 TX1 = (TX1 << 8) + databytearray(0 + arrow_z)
+                                If (TX1 > 32767) Then TX1 = TX1 - 65536
                                 TY1 = databytearray(3 + arrow_z)
                                 TY1 = (TY1 << 8) + databytearray(2 + arrow_z)
+                                If (TY1 > 32767) Then TY1 = TY1 - 65536
                                 TX2 = databytearray(5 + arrow_z)
                                 TX2 = (TX2 << 8) + databytearray(4 + arrow_z)
+                                If (TX2 > 32767) Then TX2 = TX2 - 65536
                                 TY2 = databytearray(7 + arrow_z)
                                 TY2 = (TY2 << 8) + databytearray(6 + arrow_z)
+                                If (TY2 > 32767) Then TY2 = TY2 - 65536
                                 farbe1 = databytearray(8 + arrow_z)
                                 arrow_z += 9
                                 zeiger(TX1, TY1, TX2, TY2, farbe1)
@@ -363,6 +374,7 @@ Public Class vect
                         zg1.Refresh()
                     Catch ex As Exception
                     Finally
+                        If lesedatei3 IsNot Nothing Then lesedatei3.Close()
                     End Try
                 End If
 
