@@ -578,7 +578,7 @@ Public Class LORMETRO
 
                         For c = 16 To 18
                             FirmWare_Version = FirmWare_Version & Chr(ControlData(c))
-                            SLC_Firmware(c - 11) = ControlData(c)
+                            SLC_Firmware(c - 10) = ControlData(c)
                         Next c
                         ' Here the four digits come from bytes 15 to 18. Example: 49, 52, 57, 53
                         ' give 1*1000 + 4*100 + 9*10 + 5 = 1495, the lowest value that keeps the

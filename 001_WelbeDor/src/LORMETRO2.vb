@@ -62,11 +62,11 @@ Public Class LORMETRO2
             grafik.Trace_Filename = IO.Path.GetFileName(TraceSpeicher.OpenFileDialog_Trace.FileName)
             grafik.SLT_Verzeichnis = IO.Path.GetFullPath(TraceSpeicher.OpenFileDialog_Trace.FileName)
 
-            Dim myStream As IO.Stream = TraceSpeicher.OpenFileDialog_Trace.OpenFile()
-            ' Tracelen is the file's byte count; the whole file is read in one call.
-            grafik.Tracelen = FileLen(TraceSpeicher.OpenFileDialog_Trace.FileName)
-            myStream.Read(grafik.databytearray, 0, grafik.Tracelen)
-            myStream.Close()
+            Using myStream As IO.Stream = TraceSpeicher.OpenFileDialog_Trace.OpenFile()
+                ' Tracelen is the file's byte count; the whole file is read in one call.
+                grafik.Tracelen = FileLen(TraceSpeicher.OpenFileDialog_Trace.FileName)
+                myStream.Read(grafik.databytearray, 0, grafik.Tracelen)
+            End Using
             grafik.SLT_OK = 1
 
             ' An open graphic window reloads the trace in place; Trace_Quelle is set only before a

@@ -321,6 +321,7 @@ Public Class gaskurven
         ' Starting from the inverse of the first entry makes every flag bit differ at index 69, so
         ' each band curve gets its opening edge at x = 801.
         Dim Bit_Buffer As UInt16 = Not Signal1(69)
+        Dim Letztes_Wort As UInt16 = Signal1(1467)
 
         Signal1_Sollwert_list.Add(800, 0)
 
@@ -333,7 +334,7 @@ Public Class gaskurven
             Signal1_Sollwert_list.Add(i + 732, (Signal1(i) And 1023) / 1023 * 100)
             ' Forcing the last entry to the inverse of its predecessor makes every flag bit change
             ' at x = 2199, so each band curve gets its closing edge. The set-point for this index
-            ' has already been added above.
+            ' has already been added above, and the stored word is put back after the loop.
             If i = 1467 Then Signal1(i) = Not Bit_Buffer
             ' Bit 13 chooses speed (0) or torque (1) control. At each change both curves get a
             ' vertical step in opposite order, so each runs at -20 over its own ranges and at -15
@@ -385,6 +386,7 @@ Public Class gaskurven
             End If
             Bit_Buffer = Signal1(i)
         Next
+        Signal1(1467) = Letztes_Wort
         Signal1_Sollwert_list.Add(2200, 0)
 
     End Sub
