@@ -33,24 +33,25 @@ Public Class LiveTrace
             Dim myStream As IO.Stream
             myStream = SaveFileDialog_LiveTrace.OpenFile()
             If (myStream IsNot Nothing) Then
-                ' Code to write the stream goes here.
-                If myStream.CanWrite Then
+                Using myStream
+                    ' Code to write the stream goes here.
+                    If myStream.CanWrite Then
 
-                    Dim sr As IO.StringReader = New IO.StringReader(RichTextBox1.Text)
+                        Dim sr As IO.StringReader = New IO.StringReader(RichTextBox1.Text)
 
-                    For i As Integer = 0 To RichTextBox1.TextLength - 1
+                        For i As Integer = 0 To RichTextBox1.TextLength - 1
 
-                        sr.Read(char1, 0, 1)
-                        Byte1(0) = Convert.ToByte(char1(0))
-                        ' The save turns every dot into a comma, undoing the dot conversion made
-                        ' when the record was built.
-                        If Byte1(0) = 46 Then Byte1(0) = 44 'ersetzen Punkt durch Khomma für europäisches Excel
+                            sr.Read(char1, 0, 1)
+                            Byte1(0) = Convert.ToByte(char1(0))
+                            ' The save turns every dot into a comma, undoing the dot conversion made
+                            ' when the record was built.
+                            If Byte1(0) = 46 Then Byte1(0) = 44 'ersetzen Punkt durch Khomma für europäisches Excel
 
-                        myStream.Write(Byte1, 0, 1)
-                    Next
+                            myStream.Write(Byte1, 0, 1)
+                        Next
 
-                End If
-                myStream.Close()
+                    End If
+                End Using
 
             End If
         End If
@@ -218,7 +219,8 @@ Public Class LiveTrace
         'Get Serial data from the port, and write it to RichTestBox
         ' if there is more unread data in the queue at this time, 
         'it will get delt with by a new ReceiveText event
-        If SerialPort1.BytesToRead > 0 Then
+        ' The port may have been closed since the event that queued this call.
+        If SerialPort1.IsOpen AndAlso SerialPort1.BytesToRead > 0 Then
             'Text einlesen
             Dim NumValues, I, I2 As Integer
             ' In serial mode, each received line follows a fresh device poll. The serial line is
@@ -228,6 +230,7 @@ Public Class LiveTrace
                 Try
                     StringBuffer = SerialPort1.ReadLine()
                 Catch ex As Exception
+                    StringBuffer = ""
                     CheckBox1.Checked = False
                     If SerialPort1.IsOpen Then
                         Try
@@ -242,9 +245,8 @@ Public Class LiveTrace
             For i = 0 To NumValues
                 StringBuffer_bytes(i) = AscW(StringBuffer.Chars(i))
             Next
-            ' A line of a single character gets no ", " prefix and replaces the buffered poll
-            ' text.
-            If NumValues > 0 Then
+            ' Every non-empty line gets the ", " prefix.
+            If NumValues >= 0 Then
                 StringBuffer = ", "
             End If
             For i2 = 0 To NumValues
@@ -264,9 +266,10 @@ Public Class LiveTrace
 
         If CheckBox1.Checked = True Then
             Try
-                ' DataReceived is raised on a pool thread, so Invoke moves the work onto the
-                ' form's thread before any control is touched.
-                Invoke(New Dlg1(AddressOf ReceiveText_COM))
+                ' DataReceived is raised on a pool thread, so BeginInvoke moves the work onto the
+                ' form's thread before any control is touched, without waiting for it: a Close of
+                ' the port on the form's thread would otherwise wait for this handler forever.
+                BeginInvoke(New Dlg1(AddressOf ReceiveText_COM))
             Catch ex As Exception
                 CheckBox1.Checked = False
                 If SerialPort1.IsOpen Then
