@@ -74,10 +74,10 @@ Public Class TraceSpeicher
                 grafik.SLT_Verzeichnis = Path.GetFullPath(OpenFileDialog_Trace.FileName)
                 ' grafik.databytearray must hold at least the file length in bytes, or Read
                 ' throws.
-                Dim myStream As Stream = OpenFileDialog_Trace.OpenFile()
-                grafik.Tracelen = FileLen(OpenFileDialog_Trace.FileName)
-                myStream.Read(grafik.databytearray, 0, grafik.Tracelen)
-                myStream.Close()
+                Using myStream As Stream = OpenFileDialog_Trace.OpenFile()
+                    grafik.Tracelen = FileLen(OpenFileDialog_Trace.FileName)
+                    myStream.Read(grafik.databytearray, 0, grafik.Tracelen)
+                End Using
                 ' SLT_OK is set only after the file is in databytearray.
                 grafik.SLT_OK = 1
                 If grafik.Visible = True Then

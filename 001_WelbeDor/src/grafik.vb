@@ -40,9 +40,9 @@ Public Class grafik
             Trace_Filename = IO.Path.GetFileName(start.args(1))
             SLT_Verzeichnis = IO.Path.GetFullPath(start.args(1))
             Tracelen = FileLen(SLT_Verzeichnis)
-            Dim myStream As IO.Stream = IO.File.OpenRead(SLT_Verzeichnis)
-            myStream.Read(databytearray, 0, Tracelen)
-            myStream.Close()
+            Using myStream As IO.Stream = IO.File.OpenRead(SLT_Verzeichnis)
+                myStream.Read(databytearray, 0, Tracelen)
+            End Using
             SLT_OK = 1
         End If
 

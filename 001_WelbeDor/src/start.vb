@@ -154,14 +154,15 @@ Public Class start
             grafik.SLT_Verzeichnis = System.IO.Path.GetFullPath(TraceSpeicher.OpenFileDialog_Trace.FileName)
             Dim stream As System.IO.Stream
             stream = TraceSpeicher.OpenFileDialog_Trace.OpenFile()
+            Using stream
 
-            grafik.Tracelen = FileLen(TraceSpeicher.OpenFileDialog_Trace.FileName)
+                grafik.Tracelen = FileLen(TraceSpeicher.OpenFileDialog_Trace.FileName)
 
 
-            ' databytearray must hold at least Tracelen bytes, the full file length.
-            stream.Read(grafik.databytearray, 0, grafik.Tracelen)
+                ' databytearray must hold at least Tracelen bytes, the full file length.
+                stream.Read(grafik.databytearray, 0, grafik.Tracelen)
 
-            stream.Close()
+            End Using
             grafik.SLT_OK = 1
             If grafik.Visible = True Then
                 grafik.trace_laden()
