@@ -431,8 +431,8 @@ Partial Public Class RPMlim_kurve
             Add_Point_to_Punktliste(Temp_Punkt, TempPunktliste2)
         Next i
         ' Adds an extra point to the extended list, with the last generating point's current at
-        ' 100 times its speed, unless the profile is empty. This stretches that area far past maxRPM: a speed byte of 255 with
-        ' A_maxRPM 5100 gives 510000 rpm.
+        ' 100 times its speed, unless the profile is empty. This stretches that area far past
+        ' maxRPM: a speed byte of 255 with A_maxRPM 5100 gives 510000 rpm.
         If j > 0 Then
             Temp_Punkt.RPM = data(((j - 1) * 2) + 5 + 64) * RPM_ZW * 100
             Temp_Punkt.Iac = -(data(((j - 1) * 2) + 1 + 5 + 64)) * I_ZW
