@@ -150,9 +150,10 @@ Public Class LORMETRO_DLL
 
             FT_Write_Bytes(FT_Handle, TXbuffer, 2064, LW)
             FT_Read_Bytes(FT_Handle, RXBuffer, 4, LR)
+            Array.Copy(RXBuffer, RXbuffer_short, 4)
             CRC = 0
             For k = 0 To RXBuffer(1) - 1
-                CRC = (CRC + RXBuffer(k)) And 65535
+                CRC = (CRC + RXBuffer(k)) And 255
             Next
             If RXBuffer(3) <> CUShort(CRC) Then
                 MsgBox("CRC Fehler")
@@ -526,6 +527,10 @@ Public Class LORMETRO_DLL
                 For k = 0 To RXBuffer(1) - 1
                     CRC = (CRC + RXBuffer(k)) And 255
                 Next
+                If CRC = RXBuffer(RXBuffer(1)) Then
+                    My.Settings.USB_Busy = 0
+                    Return 1
+                End If
             End If
             My.Settings.USB_Busy = 0
         Else
