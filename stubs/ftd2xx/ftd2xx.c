@@ -2,7 +2,7 @@
  * ftd2xx.c - Stand-in für FTDIs D2XX-Treiber (FTD2XX.DLL) und den Motorregler
  * ("SinusLeistungsSteller") dahinter. Kein echter Treiber, kein echtes Gerät:
  * eine kleine Bibliothek für Linux/Mono, die die D2XX-Funktionen der Declares in
- * 002_LORMETROCom/src/LORMETRO_DLL.vb exportiert und den Regler simuliert
+ * LORMETROCom/src/LORMETRO_DLL.vb exportiert und den Regler simuliert
  * (Rahmen, Antworten, Tracespeicher und Szenarien).
  * Jede Antwort wird aus dem Zustand des simulierten Reglers und der Anfrage
  * berechnet. Szenario aus FTD2XX_SCENARIO (standard, password, mux, bootloader,
