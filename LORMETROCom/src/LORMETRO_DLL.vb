@@ -3,8 +3,6 @@ Public Class LORMETRO_DLL
 
     Dim FT_Handle As Integer
     Dim Übertragungsfehler_Control As Byte = 0
-    Dim Fehler_und_Beenden As Byte = 0
-    Dim TAG_C_zyklisch As Byte = 0
     Dim TXBuffer(256) As Byte
     Dim RXBuffer(256) As Byte
 
@@ -155,7 +153,7 @@ Public Class LORMETRO_DLL
             For k = 0 To RXBuffer(1) - 1
                 CRC = (CRC + RXBuffer(k)) And 255
             Next
-            If RXBuffer(3) <> CUShort(CRC) Then
+            If RXBuffer(3) <> CRC Then
                 MsgBox("CRC Fehler")
             End If
 
@@ -174,10 +172,10 @@ Public Class LORMETRO_DLL
     Public Function DataUSB(ByRef TXbuffer() As Byte, ByRef RXbuffer() As Byte) As Byte   'byteweise
 
         Dim LR, LW As Integer
-        Dim Status, Timeout, Übertragungsfehler As Integer
-        Dim Fehler, Mod_Busy, CRC As Short
+        Dim Timeout, Übertragungsfehler As Integer
+        Dim CRC As Short
         Dim RX_error, Fehler_Anzeige, Versäumt As Byte
-        Dim vorval(256) As Byte
+        Dim Lesepuffer(256) As Byte
 
         Dim tx As DateTime
         Dim txdat As DateTime
@@ -212,7 +210,7 @@ Public Class LORMETRO_DLL
 
                 For k = 0 To 256    ''' 0 - 255 entspricht 256, max
                     RXbuffer(k) = 0
-                    vorval(k) = 0
+                    Lesepuffer(k) = 0
 
                 Next
 
@@ -236,12 +234,12 @@ Public Class LORMETRO_DLL
                     End If
                 End While
 
-                Timeout = FT_Read_Bytes(FT_Handle, vorval, 1, LR)
-                RXbuffer(1) = vorval(0)             'Bytes to Read'
+                Timeout = FT_Read_Bytes(FT_Handle, Lesepuffer, 1, LR)
+                RXbuffer(1) = Lesepuffer(0)             'Bytes to Read'
 
-                Timeout = FT_Read_Bytes(FT_Handle, vorval, LeseLaenge(RXbuffer(1), vorval), LR)
+                Timeout = FT_Read_Bytes(FT_Handle, Lesepuffer, LeseLaenge(RXbuffer(1), Lesepuffer), LR)
                 For k = 0 To RXbuffer(1) - 1
-                    RXbuffer(k + 2) = vorval(k)
+                    RXbuffer(k + 2) = Lesepuffer(k)
                 Next
 
                 If Timeout <> 0 Then
@@ -372,9 +370,9 @@ Public Class LORMETRO_DLL
     End Sub
     Public Function Mux_da() As Byte
         Dim LR, LW As Integer
-        Dim Schreiben As Byte
+        Dim Lesestatus As Byte
         Dim CRC As Short
-        Dim txbuffer(5), RXBuffer(256), vorva(256) As Byte
+        Dim txbuffer(5), RXBuffer(256), Lesepuffer(256) As Byte
 
         If My.Settings.USB_Busy = 0 Then
 
@@ -396,11 +394,11 @@ Public Class LORMETRO_DLL
 
             FT_Write_Bytes(FT_Handle, txbuffer, txbuffer(1) + 1, LW)
             FT_Read_Bytes(FT_Handle, RXBuffer, 2, LR)
-            Schreiben = FT_Read_Bytes(FT_Handle, vorva, LeseLaenge(RXBuffer(1), vorva), LR)
+            Lesestatus = FT_Read_Bytes(FT_Handle, Lesepuffer, LeseLaenge(RXBuffer(1), Lesepuffer), LR)
             For k = 0 To RXBuffer(1) - 1
-                RXBuffer(k + 2) = vorva(k)
+                RXBuffer(k + 2) = Lesepuffer(k)
             Next
-            If Schreiben <> 0 Then
+            If Lesestatus <> 0 Then
                 My.Settings.USB_Busy = 0
                 Return 0
             Else
@@ -420,9 +418,9 @@ Public Class LORMETRO_DLL
     End Function
     Public Function Regler_Status() As Byte
         Dim LR, LW As Integer
-        Dim Schreiben As Byte
+        Dim Lesestatus As Byte
         Dim CRC As Short
-        Dim txbuffer(4), RXBuffer(256), vorva(256) As Byte
+        Dim txbuffer(4), RXBuffer(256), Lesepuffer(256) As Byte
 
         If My.Settings.USB_Busy = 0 Then
 
@@ -443,11 +441,11 @@ Public Class LORMETRO_DLL
 
             FT_Write_Bytes(FT_Handle, txbuffer, txbuffer(1) + 1, LW)
             FT_Read_Bytes(FT_Handle, RXBuffer, 2, LR)
-            Schreiben = FT_Read_Bytes(FT_Handle, vorva, LeseLaenge(RXBuffer(1), vorva), LR)
+            Lesestatus = FT_Read_Bytes(FT_Handle, Lesepuffer, LeseLaenge(RXBuffer(1), Lesepuffer), LR)
             For k = 0 To RXBuffer(1) - 1
-                RXBuffer(k + 2) = vorva(k)
+                RXBuffer(k + 2) = Lesepuffer(k)
             Next
-            If Schreiben = 0 Then
+            If Lesestatus = 0 Then
                 CRC = 0
                 For k = 0 To RXBuffer(1) - 1
                     CRC = (CRC + RXBuffer(k)) And 255
@@ -495,9 +493,9 @@ Public Class LORMETRO_DLL
     End Function
     Public Function Regler_Status2(ByRef RXBuffer() As Byte) As Byte
         Dim LR, LW As Integer
-        Dim Schreiben As Byte
+        Dim Lesestatus As Byte
         Dim CRC As Short
-        Dim txbuffer(4), vorva(256) As Byte
+        Dim txbuffer(4), Lesepuffer(256) As Byte
 
         If My.Settings.USB_Busy = 0 Then
 
@@ -518,11 +516,11 @@ Public Class LORMETRO_DLL
 
             FT_Write_Bytes(FT_Handle, txbuffer, txbuffer(1) + 1, LW)
             FT_Read_Bytes(FT_Handle, RXBuffer, 2, LR)
-            Schreiben = FT_Read_Bytes(FT_Handle, vorva, LeseLaenge(RXBuffer(1), vorva), LR)
+            Lesestatus = FT_Read_Bytes(FT_Handle, Lesepuffer, LeseLaenge(RXBuffer(1), Lesepuffer), LR)
             For k = 0 To RXBuffer(1) - 1
-                RXBuffer(k + 2) = vorva(k)
+                RXBuffer(k + 2) = Lesepuffer(k)
             Next
-            If Schreiben = 0 Then
+            If Lesestatus = 0 Then
                 CRC = 0
                 For k = 0 To RXBuffer(1) - 1
                     CRC = (CRC + RXBuffer(k)) And 255
@@ -542,9 +540,9 @@ Public Class LORMETRO_DLL
 
     Public Function TagC_Firmwarealt() As Byte
         Dim LR, LW As Integer
-        Dim Schreiben As Byte
+        Dim Lesestatus As Byte
         Dim CRC As Short
-        Dim txbuffer(4), vorva(256) As Byte
+        Dim txbuffer(4), Lesepuffer(256) As Byte
 
         If My.Settings.USB_Busy = 0 Then
 
@@ -564,10 +562,10 @@ Public Class LORMETRO_DLL
             txbuffer(txbuffer(1)) = CRC
 
             FT_Write_Bytes(FT_Handle, txbuffer, txbuffer(1) + 1, LW)
-            FT_Read_Bytes(FT_Handle, vorva, 2, LR)
-            Schreiben = FT_Read_Bytes(FT_Handle, vorva, LeseLaenge(vorva(1), vorva), LR)
+            FT_Read_Bytes(FT_Handle, Lesepuffer, 2, LR)
+            Lesestatus = FT_Read_Bytes(FT_Handle, Lesepuffer, LeseLaenge(Lesepuffer(1), Lesepuffer), LR)
             My.Settings.USB_Busy = 0
-            Return Schreiben
+            Return Lesestatus
         Else
             MsgBox("USB beschäftigt Tagc_Firmwarealt")
             Return 0
@@ -1008,7 +1006,6 @@ Public Class LORMETRO_DLL
 
     End Sub
     Public Sub Com_zyklisch()
-        TAG_C_zyklisch = 1
         Dim RXBuffer(256), TXBuffer(256) As Byte
         TXBuffer(0) = &H21
         TXBuffer(1) = &H3
@@ -1018,7 +1015,6 @@ Public Class LORMETRO_DLL
 
             DataUSB(TXBuffer, RXBuffer)
         End If
-        TAG_C_zyklisch = 0
     End Sub
 
     Public Function Übertragungsfehler() As Byte
@@ -1029,23 +1025,18 @@ Public Class LORMETRO_DLL
     End Function
 
     Public Sub SpracheWählen(ByRef Sprache_LORMETRO As Byte)
-        Dim CI As System.Globalization.CultureInfo
-        Dim ci2 As System.Globalization.CultureInfo
-
         My.Settings.Sprache = Sprache_LORMETRO
 
 
         If My.Settings.Sprache = 0 Then
             My.Application.ChangeUICulture("de")
             My.Application.ChangeCulture("de-DE")
-            CI = New System.Globalization.CultureInfo("de-DE")
-            System.Threading.Thread.CurrentThread.CurrentUICulture = CI
+            System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("de-DE")
 
         Else
             My.Application.ChangeUICulture("en")
             My.Application.ChangeCulture("en-US")
-            ci2 = New System.Globalization.CultureInfo("en-US")
-            System.Threading.Thread.CurrentThread.CurrentUICulture = ci2
+            System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("en-US")
 
         End If
 

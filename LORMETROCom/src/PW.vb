@@ -18,44 +18,44 @@ Public Class PW
     End Sub
     '
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim byte_Array(256), byte_Array1(256) As Byte
+        Dim TXBuffer(256), RXBuffer(256) As Byte
         Dim i As Int32
-        Dim cryptedPW_Test As String
+        Dim PW_Eingabe As String
         Dim PW_Array() As Byte
-        byte_Array(0) = 33
-        byte_Array(1) = 11
-        byte_Array(2) = 66
+        TXBuffer(0) = 33
+        TXBuffer(1) = 11
+        TXBuffer(2) = 66
         '
         For i = 0 To 7
-            byte_Array(i + 3) = 0
+            TXBuffer(i + 3) = 0
         Next
         '
-        cryptedPW_Test = MaskedTextBox1.Text
-        PW_Array = System.Text.Encoding.Default.GetBytes(cryptedPW_Test)
+        PW_Eingabe = MaskedTextBox1.Text
+        PW_Array = System.Text.Encoding.Default.GetBytes(PW_Eingabe)
         ' Only the first 8 bytes are sent: longer input is cut off, and shorter input keeps the
         ' zeros set above. Encoding.Default uses the machine's ANSI code page.
         If PW_Array.Length >= 8 Then
             For i = 0 To 7
-                byte_Array(i + 3) = PW_Array(i)
+                TXBuffer(i + 3) = PW_Array(i)
             Next
         Else
             Dim j As Int32
             For j = 0 To PW_Array.Length - 1
-                byte_Array(j + 3) = PW_Array(j)
+                TXBuffer(j + 3) = PW_Array(j)
             Next
         End If
         '
         If My.Settings.USB_Busy = 0 Then
-            LORMETRO_DLL.DataUSB(byte_Array, byte_Array1)
+            LORMETRO_DLL.DataUSB(TXBuffer, RXBuffer)
         End If
         For i = 0 To 7
-            byte_Array(i + 3) = 0
+            TXBuffer(i + 3) = 0
         Next
-        cryptedPW_Test = ""
+        PW_Eingabe = ""
         MaskedTextBox1.Text = ""
         ' If USB_Busy was set, no request was sent and the reply stays all zero, so this counts as
         ' a failed attempt.
-        If byte_Array1(3) = &HFF Then
+        If RXBuffer(3) = &HFF Then
             Me.Close()
             ' PW_richtig returns this value: 2 on success, 0 otherwise.
             My.Settings.PW_richtig_eingegeben = 2
@@ -81,7 +81,7 @@ Public Class PW
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Close()
     End Sub
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub PW_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         ' Size and position are saved only in the Normal state, so the bounds of a minimized or
         ' maximized window are never restored.
         If Me.WindowState = FormWindowState.Normal Then

@@ -8,8 +8,8 @@ Public Class PW_neu
         Dim aString As String
         ' Both buffers hold 257 bytes because VB array bounds are upper indices; only bytes 0 to
         ' 18 are filled here.
-        Dim aBytearray(), zuv_alt_code(), code_und_zuvor_alt_neu(256) As Byte
-        ReDim zuv_alt_code(256)
+        Dim aBytearray(), RXBuffer(), code_und_zuvor_alt_neu(256) As Byte
+        ReDim RXBuffer(256)
         My.Settings.PW_richtig_eingegeben = 0
         If MaskedTextBox2.Text = MaskedTextBox3.Text Then 'neue PW eingaben müssen gleich sein
             'asc_lormetro
@@ -55,7 +55,7 @@ Public Class PW_neu
             ' While USB_Busy is nonzero nothing is sent, the reply stays all zero, and the check
             ' below reports a wrong old password.
             If My.Settings.USB_Busy = 0 Then
-                LORMETRO_DLL.DataUSB(code_und_zuvor_alt_neu, zuv_alt_code) 'Code und Password sendne (neu)
+                LORMETRO_DLL.DataUSB(code_und_zuvor_alt_neu, RXBuffer) 'Code und Password sendne (neu)
             End If
 
 
@@ -68,7 +68,7 @@ Public Class PW_neu
 
             aString = ""
             ' Byte 3 of the reply is &HFF when the device accepted the change.
-            If zuv_alt_code(3) = &HFF Then
+            If RXBuffer(3) = &HFF Then
                 ' An empty new password lifts the password protection.
                 If MaskedTextBox2.Text = "" Then
                     MsgBox(My.Resources.Resource1.Passwortschutzwurdeaufgehoben, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal Or MsgBoxStyle.MsgBoxSetForeground)
@@ -113,7 +113,7 @@ Public Class PW_neu
     End Sub
 
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.FormClosed
+    Private Sub PW_neu_Close(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.FormClosed
         ' Bounds are saved only in normal state, so a minimized or maximized size is never stored.
         If Me.WindowState = FormWindowState.Normal Then
             'Save the form size and location
