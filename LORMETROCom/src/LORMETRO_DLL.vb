@@ -174,11 +174,10 @@ Public Class LORMETRO_DLL
         Dim LR, LW As Integer
         Dim Timeout, Übertragungsfehler As Integer
         Dim CRC As Short
-        Dim RX_error, Fehler_Anzeige, Versäumt As Byte
+        Dim RX_error, Fehler_Anzeige As Byte
         Dim Lesepuffer(256) As Byte
 
         Dim tx As DateTime
-        Dim txdat As DateTime
 
         Dim Versuche As Integer
 
@@ -190,8 +189,6 @@ Public Class LORMETRO_DLL
             My.Settings.USB_Busy = 1
 
             RX_error = 0
-
-            Versäumt = 0
 
             FT_Handle = My.Settings.USB_Handle
 
@@ -217,18 +214,14 @@ Public Class LORMETRO_DLL
                 Fehler_Anzeige = 0
                 tx = DateTime.Now
 
-                txdat = DateTime.Now
                 FT_Write_Bytes(FT_Handle, TXbuffer, TXbuffer(1) + 1, LW)
 
                 Timeout = 0
-                Versäumt = 0
                 While RXbuffer(0) <> &H3F And Fehler_Anzeige < 10   '3F = ?         Kontrollzeichen 3F abwarten
                     Timeout = FT_Read_Bytes(FT_Handle, RXbuffer, 1, LR)
                     If RXbuffer(0) <> &H3F Then
                         Fehler_Anzeige = Fehler_Anzeige + 1
-                        txdat = DateTime.Now
                         If (DateTime.Now.Subtract(tx)).TotalMilliseconds > 700 Then                'busy Timeout
-                            Versäumt = 1
                             Fehler_Anzeige = 10
                         End If
                     End If
