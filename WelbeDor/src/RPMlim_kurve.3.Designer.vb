@@ -1,4 +1,0 @@
-Partial Class RPMlim_kurve
-    Inherits System.Windows.Forms.Form
-
-End Class
