@@ -4,7 +4,7 @@ Imports System.Math
 Partial Public Class RPMlim_kurve
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub RPMlim_kurve_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
 
         ' Size and Location are stored only in the normal state. When the window is maximized or
         ' minimized they hold that state's bounds, which would overwrite the saved restore size.
@@ -125,11 +125,8 @@ Partial Public Class RPMlim_kurve
         ' The label uses the pane's scale factor and chart rectangle, so it is placed only once
         ' RPMlim_kurve_geladen is 1.
         If RPMlim_kurve_geladen = 1 Then
-            Dim A As Double
-
             '------ LinkLabel ---------------
-            A = 6 * zg1.GraphPane.CalcScaleFactor()
-            LinkLabel1.Font = New System.Drawing.Font("Arial Black", A)
+            LinkLabel1.Font = New System.Drawing.Font("Arial Black", 6 * zg1.GraphPane.CalcScaleFactor())
             ' Lets pending messages run before Chart.Rect is read for the label position.
             Application.DoEvents()
             ' The label sits 20 scaled units below the bottom of the chart area.
@@ -311,7 +308,7 @@ Partial Public Class RPMlim_kurve
 
     End Sub
     '--------------------------------------------------------------------------------- 
-    Private Function ZedGraphControl1_MouseDownEvent(ByVal zgControl As ZedGraphControl, ByVal e As MouseEventArgs) As Boolean Handles zg1.MouseDownEvent
+    Private Function zg1_MouseDownEvent(ByVal zgControl As ZedGraphControl, ByVal e As MouseEventArgs) As Boolean Handles zg1.MouseDownEvent
         ' Only the left button starts a drag; other buttons fall through to ZedGraph's default
         ' handling.
         If e.Button = Windows.Forms.MouseButtons.Left Then
@@ -319,13 +316,13 @@ Partial Public Class RPMlim_kurve
             ' Is there an object near the mouse click?
             Dim mousePt As New PointF(e.X, e.Y)
 
-            Dim objs As Object = New Object 'Hilfsobjekt
-            Dim stato As Integer
+            Dim objs As Object = Nothing 'Hilfsobjekt
+            Dim objIndex As Integer
 
             ' The status box is checked first, so a click on it drags the box even when a curve
             ' point lies near.
             Using g As Graphics = zg1.CreateGraphics
-                If myPane_AP.FindNearestObject(mousePt, g, objs, stato) Then
+                If myPane_AP.FindNearestObject(mousePt, g, objs, objIndex) Then
 
                     If TypeOf (objs) Is ZedGraph.TextObj Then 'Statusfenster Verschieben
                         If CType(objs, TextObj).Tag = "Statusfenster" Then
@@ -365,19 +362,19 @@ Partial Public Class RPMlim_kurve
 
     End Function
     '----------------------------------------------------------------------------------------------------------------------------
-    Private Function ZedGraphControl1_MousemoveEvent(ByVal zgControl As ZedGraphControl, ByVal e As MouseEventArgs) As Boolean Handles zg1.MouseMoveEvent  'BEREITS BEARBEITET
+    Private Function zg1_MouseMoveEvent(ByVal zgControl As ZedGraphControl, ByVal e As MouseEventArgs) As Boolean Handles zg1.MouseMoveEvent
 
         ' The world position under the pointer is kept for the Standard label and for Space, which
         ' adds a tracker point there.
         If kontext_menu_track_free_cursor_checked Or kontext_menu_standard_checked Then  'Bestimmung des Punktes für die Standard- oder Trackerfunktion
-            Dim mous3 As New PointF(e.X, e.Y)
+            Dim mousePt As New PointF(e.X, e.Y)
             Dim x As Double
             Dim y As Double
 
-            myPane_AP.ReverseTransform(mous3, x, y)
+            myPane_AP.ReverseTransform(mousePt, x, y)
             kontext_menu_punkt.RPM = x
             kontext_menu_punkt.Iac = y
-            kontext_menu_eta_mouse_point = mous3
+            kontext_menu_eta_mouse_point = mousePt
 
 
         End If
@@ -421,21 +418,21 @@ Partial Public Class RPMlim_kurve
 
             Dim new_pointList As PointPairList
             Dim newpoint As New PointF(e.X, e.Y)
-            Dim statuspoint_x As Double = 0
-            Dim statuspoint_y As Double = 0
+            Dim drag_x As Double = 0
+            Dim drag_y As Double = 0
             Dim new_point As Punkt
             Dim new_pointPair As PointPair
-            Dim new_severPoint As Point
+            Dim new_clientPoint As Point
 
-            myPane_AP.ReverseTransform(newpoint, statuspoint_x, statuspoint_y)
-            new_point.RPM = statuspoint_x
-            new_point.Iac = statuspoint_y
-            new_severPoint = zg1.PointToClient(Cursor.Position)
-            new_pointPair = New PointPair(statuspoint_x, statuspoint_y)
+            myPane_AP.ReverseTransform(newpoint, drag_x, drag_y)
+            new_point.RPM = drag_x
+            new_point.Iac = drag_y
+            new_clientPoint = zg1.PointToClient(Cursor.Position)
+            new_pointPair = New PointPair(drag_x, drag_y)
 
             ' The point moves only while the pointer is over zg1 and inside MKL_Area. A False
             ' return leaves it at its last accepted position.
-            If zg1.ClientRectangle.Contains(new_severPoint) AndAlso Point_in_Poly(MKL_Area, new_point, 100) Then 'Innerhalb des Kurvenfensters
+            If zg1.ClientRectangle.Contains(new_clientPoint) AndAlso Point_in_Poly(MKL_Area, new_point, 100) Then 'Innerhalb des Kurvenfensters
 
 
                 ' For these menus negative current must lie in the generator area and positive
@@ -477,7 +474,7 @@ Partial Public Class RPMlim_kurve
 
     End Function
     '---------------------------------------------------------------------------------------------------------------------------
-    Private Function ZedGraphControl1_MouseUpEvent(ByVal zgControl As ZedGraphControl, ByVal e As MouseEventArgs) As Boolean Handles zg1.MouseUpEvent
+    Private Function zg1_MouseUpEvent(ByVal zgControl As ZedGraphControl, ByVal e As MouseEventArgs) As Boolean Handles zg1.MouseUpEvent
 
         ' Only the status box drag ends on button release; a tracker drag ends with Space or
         ' Delete.
@@ -503,9 +500,7 @@ Partial Public Class RPMlim_kurve
     End Sub
     '-----------------------------------------------------------------------------------------------------------------------
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-        Dim tempKey As Keys = keyData
-
-        Select Case tempKey
+        Select Case keyData
             Case Keys.Delete
                 ' Delete works only on a point picked for dragging, and it never leaves fewer than
                 ' two points in the list.
@@ -523,12 +518,12 @@ Partial Public Class RPMlim_kurve
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
     '---------------------------------------------------------------------------------------------------------------------
-    Protected Overrides Function ProcessKeyPreview(ByRef msg As System.Windows.Forms.Message) As Boolean  'BEREITS BEARBEITET
+    Protected Overrides Function ProcessKeyPreview(ByRef msg As System.Windows.Forms.Message) As Boolean
 
         ' &H101 is WM_KEYUP. Acting on key release fires once per press, even while a held key
         ' repeats key-down messages.
         If (msg.Msg = &H101) Then 'Wichtig sonst geht er in ArbeitspunktKontext hinein
-            If (msg.WParam.ToInt32 = 32) Then 'Space
+            If (msg.WParam.ToInt32 = Keys.Space) Then 'Space
 
                 zg1.Focus()
                 ' The Standard cursor takes priority over both tracker modes; Space toggles

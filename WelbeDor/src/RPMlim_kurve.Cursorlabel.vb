@@ -9,14 +9,6 @@ Partial Public Class RPMlim_kurve
     Inherits System.Windows.Forms.Form
 
     Private Sub cursorlabel()
-        Dim std_x As Double
-        Dim std_y As Double
-        Dim eta_x As Double
-        Dim eta_y As Double
-        Dim p_x As Double
-        Dim p_y As Double
-        Dim pv_x As Double
-        Dim pv_y As Double
 
         ' Only while dragging: the free tracker always follows the context point, and a pinned
         ' standard label keeps its point.
@@ -53,15 +45,15 @@ Partial Public Class RPMlim_kurve
         If (is_menu = 1) Then
             Dim canvasPt As System.Drawing.Point
             Dim mousePt As PointF
-            Dim reply1 As Byte
+            Dim im_Bereich As Byte
             canvasPt = zg1.PointToClient(Windows.Forms.Cursor.Position)
             If (kontext_menu_standard_checked = True Or kontextlabel_point_pinned = True) Then
-                reply1 = 0
+                im_Bereich = 0
                 ' A label counts as valid only if the pointer is on the chart (or dragging is off)
                 ' and the point lies inside MKL_Area.
-                If ((zg1.ClientRectangle.Contains(canvasPt) = True Or kontextlabel_Dragable = False) AndAlso Point_in_Poly(MKL_Area, cursorlabel_punkt, 100) = True) Then reply1 = 1
+                If ((zg1.ClientRectangle.Contains(canvasPt) = True Or kontextlabel_Dragable = False) AndAlso Point_in_Poly(MKL_Area, cursorlabel_punkt, 100) = True) Then im_Bereich = 1
                 ' A pinned label is drawn even when the inside test fails.
-                If (reply1 = 1 Or kontextlabel_point_pinned = True) Then
+                If (im_Bereich = 1 Or kontextlabel_point_pinned = True) Then
                     kontextlabel_point_ok = True
                     standard_aktuell_label(cursorlabel_punkt)
                     mousePt.X = cursorlabel_punkt.RPM
@@ -102,10 +94,8 @@ Partial Public Class RPMlim_kurve
                     kontextlabel_point_ok = False
                     If (Point_in_Poly(MKL_Area, cursorlabel_punkt, 100) = True) Then
                         eta_aktuell_label(cursorlabel_punkt)
-                        eta_x = cursorlabel_punkt.RPM
-                        eta_y = cursorlabel_punkt.Iac
-                        mousePt.X = eta_x
-                        mousePt.Y = eta_y
+                        mousePt.X = cursorlabel_punkt.RPM
+                        mousePt.Y = cursorlabel_punkt.Iac
                         Cursor_Crosshair_ZG(1, 0).Add2(mousePt)
                     End If
                 Else
@@ -120,10 +110,8 @@ Partial Public Class RPMlim_kurve
                     kontextlabel_point_ok = False
                     If (Point_in_Poly(MKL_Area, tracklabel_punkt, 100) = True) Then
                         eta_aktuell_label(tracklabel_punkt)
-                        p_x = tracklabel_punkt.RPM
-                        p_y = tracklabel_punkt.Iac
-                        mousePt.X = p_x
-                        mousePt.Y = p_y
+                        mousePt.X = tracklabel_punkt.RPM
+                        mousePt.Y = tracklabel_punkt.Iac
                         Cursor_Crosshair_ZG(0, 0).Add2(mousePt)
                     End If
                 Else
@@ -142,11 +130,9 @@ Partial Public Class RPMlim_kurve
                     kontextlabel_point_ok = False
                     If (Point_in_Poly(MKL_Area, cursorlabel_punkt, 100) = True) Then
                         p_aktuell_label(cursorlabel_punkt)
-                        std_x = cursorlabel_punkt.RPM
-                        std_y = cursorlabel_punkt.Iac
                         kontextlabel_point_ok = True
-                        mousePt.X = std_x
-                        mousePt.Y = std_y
+                        mousePt.X = cursorlabel_punkt.RPM
+                        mousePt.Y = cursorlabel_punkt.Iac
                         Cursor_Crosshair_ZG(1, 0).Add2(mousePt)
                     End If
                 Else
@@ -164,10 +150,8 @@ Partial Public Class RPMlim_kurve
                     If (Point_in_Poly(MKL_Area, tracklabel_punkt, 100) = True) Then
                         kontextlabel_point_ok = True
                         p_aktuell_label(tracklabel_punkt)
-                        p_x = tracklabel_punkt.RPM
-                        p_y = tracklabel_punkt.Iac
-                        mousePt.X = p_x
-                        mousePt.Y = p_y
+                        mousePt.X = tracklabel_punkt.RPM
+                        mousePt.Y = tracklabel_punkt.Iac
                         Cursor_Crosshair_ZG(0, 0).Clear()
                         Cursor_Crosshair_ZG(0, 0).Add2(mousePt)
                     Else
@@ -186,19 +170,17 @@ Partial Public Class RPMlim_kurve
         ElseIf (is_menu = 8 Or is_menu = 9 Or is_menu = 10) Then
             Dim canvasPt As System.Drawing.Point
             Dim mousePt As PointF
-            Dim reply1 As Byte
+            Dim im_Bereich As Byte
             canvasPt = zg1.PointToClient(Windows.Forms.Cursor.Position)
             If (kontext_menu_standard_checked = True Or kontextlabel_point_pinned = True) Then
-                reply1 = 0
+                im_Bereich = 0
                 If ((zg1.ClientRectangle.Contains(canvasPt) = True Or kontextlabel_Dragable = False) AndAlso _
-                    Point_in_Poly(MKL_Area, cursorlabel_punkt, 100) = True) Then reply1 = 1
-                If (reply1 = 1 Or kontextlabel_point_pinned = True) Then
+                    Point_in_Poly(MKL_Area, cursorlabel_punkt, 100) = True) Then im_Bereich = 1
+                If (im_Bereich = 1 Or kontextlabel_point_pinned = True) Then
                     kontextlabel_point_ok = True
                     pv_aktuell_label(cursorlabel_punkt)
-                    pv_x = cursorlabel_punkt.RPM
-                    pv_y = cursorlabel_punkt.Iac
-                    mousePt.X = pv_x
-                    mousePt.Y = pv_y
+                    mousePt.X = cursorlabel_punkt.RPM
+                    mousePt.Y = cursorlabel_punkt.Iac
                     Cursor_Crosshair_ZG(1, 0).Clear()
                     Cursor_Crosshair_ZG(1, 0).Add2(mousePt)
                 Else
@@ -212,10 +194,8 @@ Partial Public Class RPMlim_kurve
                 If ((zg1.ClientRectangle.Contains(canvasPt) = True Or kontextlabel_Dragable = False) AndAlso Point_in_Poly(MKL_Area, tracklabel_punkt, 100) = True) Then
                     kontextlabel_point_ok = True
                     pv_aktuell_label(tracklabel_punkt)
-                    pv_x = tracklabel_punkt.RPM
-                    pv_y = tracklabel_punkt.Iac
-                    mousePt.X = pv_x
-                    mousePt.Y = pv_y
+                    mousePt.X = tracklabel_punkt.RPM
+                    mousePt.Y = tracklabel_punkt.Iac
                     Cursor_Crosshair_ZG(0, 0).Clear()
                     Cursor_Crosshair_ZG(0, 0).Add2(mousePt)
                 Else
@@ -403,7 +383,7 @@ Partial Public Class RPMlim_kurve
     Private Sub Farbpalette()
         Dim lauf As Byte
         Dim R As Byte = 255
-        Dim Obermass As ZedGraph.HSBColor
+        Dim HSB_Farbe As ZedGraph.HSBColor
         Dim G As Byte = 255
         Dim B As Byte = 0
 
@@ -414,22 +394,22 @@ Partial Public Class RPMlim_kurve
 
         Farben2(0) = Color.FromArgb(255, 199, 250, 199)
 
-        Obermass = HSBColor.FromRGB(Farben2(0))        'wert ist das Color den man umwandeln will
-        Obermass.S = Obermass.S * Saettigung_Farben
+        HSB_Farbe = HSBColor.FromRGB(Farben2(0))        'wert ist das Color den man umwandeln will
+        HSB_Farbe.S = HSB_Farbe.S * Saettigung_Farben
         ' Lifts brightness toward 255 by the unsaturated share, e.g. B=200 with fraction 0.6 gives
         ' 200 + 22 = 222. Only entry 0 and entries 86 to 100 are lightened; entries 1 to 85 only
         ' lose saturation.
-        Obermass.B = Obermass.B + CByte((255 - Obermass.B) * (1 - Saettigung_Farben))
-        Farben(0) = Obermass
+        HSB_Farbe.B = HSB_Farbe.B + CByte((255 - HSB_Farbe.B) * (1 - Saettigung_Farben))
+        Farben(0) = HSB_Farbe
 
         ' Yellow to red: G drops by 3 per step, from 255 at lauf=1 to 3 at lauf=85. Farben and
         ' Farben2 need at least 101 entries (indices 0 to 100).
         For lauf = 1 To 85
             G = 255 - ((lauf - 1) * 3)
             Farben2(lauf) = Color.FromArgb(255, R, G, B)
-            Obermass = HSBColor.FromRGB(Farben2(lauf))        'wert ist das Color den man umwandeln will
-            Obermass.S = Obermass.S * Saettigung_Farben
-            Farben(lauf) = Obermass
+            HSB_Farbe = HSBColor.FromRGB(Farben2(lauf))        'wert ist das Color den man umwandeln will
+            HSB_Farbe.S = HSB_Farbe.S * Saettigung_Farben
+            Farben(lauf) = HSB_Farbe
         Next
 
         ' The For loop leaves lauf at 86, so this loop fills 86 to 100 and darkens red by 4 per
@@ -437,10 +417,10 @@ Partial Public Class RPMlim_kurve
         G = 0
         Do Until lauf > 100
             Farben2(lauf) = Color.FromArgb(255, R, G, B)
-            Obermass = HSBColor.FromRGB(Farben2(lauf))        'wert ist das Color den man umwandeln will
-            Obermass.S = Obermass.S * Saettigung_Farben
-            Obermass.B = Obermass.B + CByte((255 - Obermass.B) * (1 - Saettigung_Farben))
-            Farben(lauf) = Obermass
+            HSB_Farbe = HSBColor.FromRGB(Farben2(lauf))        'wert ist das Color den man umwandeln will
+            HSB_Farbe.S = HSB_Farbe.S * Saettigung_Farben
+            HSB_Farbe.B = HSB_Farbe.B + CByte((255 - HSB_Farbe.B) * (1 - Saettigung_Farben))
+            Farben(lauf) = HSB_Farbe
             lauf += 1
             R -= 4
         Loop

@@ -158,27 +158,27 @@ Partial Public Class RPMlim_kurve
         End If
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
+    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
         A_UZK = NumericUpDown1.Value
     End Sub
-    Private Sub NumericUpDown9_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown9.ValueChanged
+    Private Sub NumericUpDown9_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown9.ValueChanged
         A_Id = NumericUpDown9.Value
     End Sub
-    Private Sub NumericUpDown5_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown5.ValueChanged
+    Private Sub NumericUpDown5_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown5.ValueChanged
         A_PolePairs = NumericUpDown5.Value
     End Sub
-    Private Sub NumericUpDown2_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown2.ValueChanged
+    Private Sub NumericUpDown2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown2.ValueChanged
         ' The box works in thousandths of A_R's unit: 25 in the box gives 0.025.
         A_R = NumericUpDown2.Value / 1000
     End Sub
-    Private Sub NumericUpDown3_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown3.ValueChanged
+    Private Sub NumericUpDown3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown3.ValueChanged
         ' The box works in millionths of A_Lq's unit: 150 in the box gives 0.00015.
         A_Lq = NumericUpDown3.Value / 1000000
     End Sub
-    Private Sub NumericUpDown8_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown8.ValueChanged
+    Private Sub NumericUpDown8_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown8.ValueChanged
         A_Ld = NumericUpDown8.Value / 1000000
     End Sub
-    Private Sub NumericUpDown4_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown4.ValueChanged
+    Private Sub NumericUpDown4_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown4.ValueChanged
         A_Ke = NumericUpDown4.Value
         ' Example: Ke = 10 gives KV = 1000 / 10 / 2.449 ≈ 40.82.
         A_KV = 1000 / A_Ke / Math.Sqrt(6)
@@ -193,7 +193,7 @@ Partial Public Class RPMlim_kurve
         NumericUpDown7.Value = A_KT
         Label14.Text = Format(A_KV, "0.00")
     End Sub
-    Private Sub NumericUpDown7_ValueChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown7.ValueChanged
+    Private Sub NumericUpDown7_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown7.ValueChanged
         A_KT = NumericUpDown7.Value
     End Sub
     Private Sub NumericUpDown15_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown15.ValueChanged
@@ -234,7 +234,7 @@ Partial Public Class RPMlim_kurve
     Private Sub Rahmen(ByRef area() As Area, ByRef Zedgraphlist(,) As Zedgraph.PointPairList)
         Clear_Zedgraph_List_Array(Zedgraphlist)
         Dim i, A, ii, iii, n As Integer
-        Dim B(), C(), x_, y_, x_Min, last_Event, MaxStrecke, Strecke As Double
+        Dim B(), C(), x_, y_, dx_rel, dy_rel, MinStrecke, Strecke As Double
         If is_menu > 7 Then
             For i = Untergrenze \ Schrittweite To Obergrenze \ Schrittweite
                 '-----------------BUGFIX-----------------
@@ -284,18 +284,18 @@ Partial Public Class RPMlim_kurve
                 If area(i + 1).Count > 0 Then
                     ' Sentinel. If no point comes closer, ii stays 0 and the walk below adds
                     ' nothing.
-                    MaxStrecke = 100000
+                    MinStrecke = 100000
                     ii = 0
                     iii = Polygonliste.Polygone(area(i).Polygon(1)).Count
                     For n = 1 To iii
                         ' Distance is relative to the next contour's first point, per axis.
                         ' Example: a point at 900 rpm, 45 A against a start of 1000 rpm, 50 A
                         ' gives 0.1 and 0.1, so the distance is about 0.141.
-                        last_Event = (1 - Punktliste.Punkte(Polygonliste.Polygone(area(i).Polygon(1)).Polygonpunkte(n).Pointer).Iac / Punktliste.Punkte(Polygonliste.Polygone(area(i + 1).Polygon(1)).Polygonpunkte(1).Pointer).Iac)
-                        x_Min = (1 - Punktliste.Punkte(Polygonliste.Polygone(area(i).Polygon(1)).Polygonpunkte(n).Pointer).RPM / Punktliste.Punkte(Polygonliste.Polygone(area(i + 1).Polygon(1)).Polygonpunkte(1).Pointer).RPM)
-                        Strecke = Math.Sqrt(last_Event ^ 2 + x_Min ^ 2)
-                        If Strecke < MaxStrecke Then
-                            MaxStrecke = Strecke
+                        dy_rel = (1 - Punktliste.Punkte(Polygonliste.Polygone(area(i).Polygon(1)).Polygonpunkte(n).Pointer).Iac / Punktliste.Punkte(Polygonliste.Polygone(area(i + 1).Polygon(1)).Polygonpunkte(1).Pointer).Iac)
+                        dx_rel = (1 - Punktliste.Punkte(Polygonliste.Polygone(area(i).Polygon(1)).Polygonpunkte(n).Pointer).RPM / Punktliste.Punkte(Polygonliste.Polygone(area(i + 1).Polygon(1)).Polygonpunkte(1).Pointer).RPM)
+                        Strecke = Math.Sqrt(dy_rel ^ 2 + dx_rel ^ 2)
+                        If Strecke < MinStrecke Then
+                            MinStrecke = Strecke
                             ii = n
                         End If
                     Next
@@ -513,8 +513,8 @@ Partial Public Class RPMlim_kurve
         Dim i, ii As Integer
         Clear_Zedgraph_List_Array(KL_UND_MKL_UND_IPROFIL_Mot_Poly_ZG)
         Clear_Zedgraph_List_Array(KL_UND_MKL_Mot_Poly_ZG)
-        initBOX_Ecken(1, New Func(Of Double, Double, Double)(AddressOf F_ETA_Motor_mot_R))
-        z_max(EA, EB, Eye, New Func(Of Double, Double, Double)(AddressOf F_ETA_Motor_mot_R))
+        initBOX_Ecken(1, AddressOf F_ETA_Motor_mot_R)
+        z_max(EA, EB, Eye, AddressOf F_ETA_Motor_mot_R)
         initBOX_Winkel(Eye)
 
         ' Slots 0 to 100 are cleared, so contour indices above 100 have no area.
@@ -546,10 +546,10 @@ Partial Public Class RPMlim_kurve
         ' A level at or above Eye.z is not traced.
         If (REF < Eye.z) Then
             fwrite_xy(Eye.x, Eye.y)
-            snitz(EC, Eye, P0, New Func(Of Double, Double, Double)(AddressOf F_ETA_Motor_mot_R))
+            snitz(EC, Eye, P0, AddressOf F_ETA_Motor_mot_R)
             beta_min = my_atan2(P0, Eye)
             beta_max = 270 * G2R
-            xLOOP(beta_min, beta_max, New Func(Of Double, Double, Double)(AddressOf F_ETA_Motor_mot_R))
+            xLOOP(beta_min, beta_max, AddressOf F_ETA_Motor_mot_R)
         End If
     End Sub
     Private Sub F_Eta_Motor_mot_Highlight()

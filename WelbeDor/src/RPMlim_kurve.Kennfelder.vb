@@ -3,7 +3,6 @@ Imports ZedGraph
 
 Partial Public Class RPMlim_kurve
     Inherits Form
-    '----NUR in RPMlim_kurve_p8_Anregelung.vb initialisiert und verändern
     'für Präcision der Punkteliste
     'Abstand für Punkte wegen Überschneidung
     'Abstand für Winkel
@@ -532,7 +531,6 @@ Partial Public Class RPMlim_kurve
         Clear_Zedgraph_List_Array(KL_Highlight_Rahmen_Gen_ZG)
         Highlight_Area(3).Count = 0
         Highlight_Area(4).Count = 0
-        Dim hi_abs As Double = Obergrenze / 100 * highlight
         REF = Obergrenze / 100 * highlight
         F_P_mech_gen_Poly()
         Create_Area_from_List(TempPunktliste1, Highlight_Area(3))

@@ -394,7 +394,7 @@ Partial Public Class RPMlim_kurve
         ' Else branch hides it.
         If CheckBox4.Checked And (CheckBox6.Checked Or CheckBox7.Checked) And is_menu > 1 Then
 
-            Dim farbquotrpm As Integer
+            Dim farbschritt As Integer
             Dim obertmp As Integer
             Dim untertmp As Integer
 
@@ -403,9 +403,9 @@ Partial Public Class RPMlim_kurve
             If is_menu = 2 Or is_menu = 3 Or is_menu = 4 Then
                 obertmp = Obergrenze
                 untertmp = Untergrenze
-                farbquotrpm = Schrittweite
+                farbschritt = Schrittweite
             Else
-                farbquotrpm = Schrittweite_prozent
+                farbschritt = Schrittweite_prozent
                 untertmp = 0
                 obertmp = 100
             End If
@@ -414,7 +414,7 @@ Partial Public Class RPMlim_kurve
 
             ' The step must be non-zero, since a For loop with Step 0 never ends. Every i up to
             ' obertmp must also be a valid colour bar index.
-            For i = untertmp To obertmp Step farbquotrpm
+            For i = untertmp To obertmp Step farbschritt
                 colorbar_list(i) = New PointPairList
                 colorbar_list2(i) = New PointPairList
                 colorbar_list(i).Clear()
@@ -422,13 +422,13 @@ Partial Public Class RPMlim_kurve
                 ' Each bar reaches the top of its band. Example: step 10 and i = 50 give a height
                 ' of 0.6. Bars at x = 1 use Farben2 and bars at x = 0.5 use Farben, matching the
                 ' two palettes of the map.
-                colorbar_list(i).Add2(1, (i + farbquotrpm) / 100)
-                colorbar_list2(i).Add2(0.5, (i + farbquotrpm) / 100)
+                colorbar_list(i).Add2(1, (i + farbschritt) / 100)
+                colorbar_list2(i).Add2(0.5, (i + farbschritt) / 100)
 
 
             Next
 
-            For i = untertmp To obertmp Step farbquotrpm
+            For i = untertmp To obertmp Step farbschritt
                 colorbar = myPane_AP2.AddBar("", colorbar_list(i), Color.Transparent)
 
                 If is_menu = 2 Or is_menu = 3 Or is_menu = 4 Then
@@ -532,8 +532,8 @@ Partial Public Class RPMlim_kurve
             ' boundary. Example: a lower limit of 50 and a step of 10 give ticks every 0.1 from
             ' 0.5.
             myPane_AP2.Y2Axis.Scale.BaseTic = untertmp / 100
-            myPane_AP2.Y2Axis.Scale.MinorStep = farbquotrpm / 100
-            myPane_AP2.Y2Axis.Scale.MajorStep = farbquotrpm / 100
+            myPane_AP2.Y2Axis.Scale.MinorStep = farbschritt / 100
+            myPane_AP2.Y2Axis.Scale.MajorStep = farbschritt / 100
 
         Else
 

@@ -336,13 +336,11 @@ Partial Public Class RPMlim_kurve
         TabControl1.Appearance = TabAppearance.Buttons
         TabControl1.ResumeLayout()
 
-        Dim tabpages As System.Windows.Forms.TabControl.TabPageCollection = TabControl1.TabPages
-
         ' DisplayMember is set before DataSource so the items show each page's Text as soon as
         ' they are bound. The list follows TabPages order, which lets the combo index serve as the
         ' tab index.
         EnableItemComboBox1.DisplayMember = "Text"
-        EnableItemComboBox1.DataSource = tabpages    'füllt die box automatsich
+        EnableItemComboBox1.DataSource = TabControl1.TabPages    'füllt die box automatsich
 
         SetSize()
         ' CheckBox3 is hidden only in the Else branch; with the option set, it keeps its designer
@@ -466,7 +464,7 @@ Partial Public Class RPMlim_kurve
     ''' <summary>
     ''' This relies on the combo box being bound to TabControl1.TabPages in the same order.
     ''' </summary>
-    Private Sub listControl_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableItemComboBox1.SelectedIndexChanged
+    Private Sub EnableItemComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableItemComboBox1.SelectedIndexChanged
         TabControl1.SelectedIndex = EnableItemComboBox1.SelectedIndex
     End Sub
 
@@ -474,7 +472,7 @@ Partial Public Class RPMlim_kurve
     ''' Setting Size in Load also raises Resize, so SetSize can run before the charts, tabs and
     ''' controls are configured, and it has to cope with that.
     ''' </summary>
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub RPMlim_kurve_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         SetSize()
     End Sub
 End Class

@@ -6,7 +6,7 @@ Partial Public Class RPMlim_kurve
 
     ' Modellfunktionen, Konturverfolgung und Kennfeldroutinen des Betriebsbereichs.
     ' w = elektrische Kreisfrequenz in rad/s (RPM * Polpaare * PI / 30), iq = Querstrom in A mit Vorzeichen.
-    ' Das Modell ist eine Schätzung nach Namen und Kommentaren (RPMLIM.md §3), bewusst einfach gehalten:
+    ' Das Modell ist eine Schätzung nach Namen und Kommentaren, bewusst einfach gehalten:
     ' Is² = iq² + Id², Pem = 1,5 * w * psi * iq, Pcu = 0,5 * 3R * Is², Pfe = M0 + M1 * |w| + M2 * w²,
     ' Pecu = E0 + E1 * Is + E2 * Is². Generatorisch liefern die Funktionen Beträge.
 

@@ -14,17 +14,17 @@ Partial Public Class RPMlim_kurve
     ''' + 10000. A point with NaN speed or current is not stored; the returned index is then that of
     ''' the last stored point, or 0 on an empty list.
     ''' </summary>
-    Friend Function Add_Point_to_Punktliste(ByRef P As Punkt, ByRef Punktliste As Punktlist) As Integer
+    Friend Function Add_Point_to_Punktliste(ByRef P As Punkt, ByRef Liste As Punktlist) As Integer
 
-        If Punktliste.Count > 0 AndAlso Punktliste.Count >= (Punktliste.Punkte.Length - 1) Then ReDim Preserve Punktliste.Punkte(Punktliste.Punkte.Length + 10000)
-        Punktliste.Count += 1
+        If Liste.Count > 0 AndAlso Liste.Count >= (Liste.Punkte.Length - 1) Then ReDim Preserve Liste.Punkte(Liste.Punkte.Length + 10000)
+        Liste.Count += 1
         If Double.IsNaN(P.RPM) Or Double.IsNaN(P.Iac) Then
-            Punktliste.Count -= 1 : Return Punktliste.Count
+            Liste.Count -= 1 : Return Liste.Count
         End If
-        Punktliste.Punkte(Punktliste.Count).RPM = P.RPM
-        Punktliste.Punkte(Punktliste.Count).Iac = P.Iac
+        Liste.Punkte(Liste.Count).RPM = P.RPM
+        Liste.Punkte(Liste.Count).Iac = P.Iac
 
-        Return Punktliste.Count
+        Return Liste.Count
     End Function
     ''' <summary>
     ''' Copies every point into the shared Punktliste and stores only its index (bk) in the new
@@ -127,14 +127,14 @@ Partial Public Class RPMlim_kurve
     ''' bound.
     ''' </summary>
     Private Sub Clear_Zedgraph_List_Array(ByRef Zedgraph_list As ZedGraph.PointPairList(,))
-        Dim yy As Integer = UBound(Zedgraph_list, 1)
-        Dim xx As Integer = UBound(Zedgraph_list, 2)
+        Dim i_max As Integer = UBound(Zedgraph_list, 1)
+        Dim j_max As Integer = UBound(Zedgraph_list, 2)
 
         Dim i As Integer
         Dim j As Integer
 
-        For i = 0 To yy
-            For j = 0 To xx
+        For i = 0 To i_max
+            For j = 0 To j_max
                 Zedgraph_list(i, j).Clear()
             Next
         Next
@@ -369,7 +369,6 @@ Partial Public Class RPMlim_kurve
     ''' </summary>
     Friend Function Point_in_Poly(ByRef Area As Area, ByVal Punkt As Punkt, ByVal Skalierfaktor As UInt16) As Boolean
         Dim Polylist As New List(Of ClipperLib.IntPoint) 'Polylist, die die aktuell zu bearbeitende Area enthält
-        Dim Schnittpunkte(1) As Punkt
 
         Dim i As Integer
         Dim j As Integer
@@ -467,12 +466,9 @@ Partial Public Class RPMlim_kurve
             textb.FontSpec.StringAlignment = Drawing.StringAlignment.Center
             myPane_AP.GraphObjList.Add(textb)
         Else
-            Dim P As New Punkt
             Dim txt As String
             Dim textf1 As ZedGraph.TextObj
 
-            P.RPM = A_RPM_OV_a
-            P.Iac = A_Iq_a
             txt = " ---- "
             ' The marker line appears only when CheckBox6 or CheckBox7 is checked, a marker menu
             ' is active (is_menu above 1) and highlight is positive.

@@ -53,11 +53,11 @@ Partial Public Class RPMlim_kurve
                 A_maxRPM = (data(27 + 1) + (data(27) * 256)) '"
                 ' The speed word is sent low byte first, with the sign bit masked off. 10922
                 ' counts equal A_maxRPM, so 5461 counts with A_maxRPM 6000 give 3000 rpm.
-                A_RPM_OV = (data(32) + CInt(data(33) And &H7F) * 256) / 10922 * A_maxRPM '"
+                A_RPM_OV = (data(32) + (data(33) And &H7F) * 256) / 10922 * A_maxRPM '"
                 ' Iq is a word sent low byte first, with bit 7 of the high byte as its sign. 4096
                 ' counts equal A_Amps, so bytes 00 08 give 2048, half of A_Amps, and 00 88 give
                 ' the same value negated.
-                A_Iq = A_Amps * (data(34) + CInt(data(35) And &H7F) * 256) / 4096
+                A_Iq = A_Amps * (data(34) + (data(35) And &H7F) * 256) / 4096
                 If (data(35) And &H80) = &H80 Then A_Iq = -A_Iq
                 If LORMETRO.MStatus(LORMETRO.Zone).Projekt = 5 Then
                     ' In project 5 the speed sign bit also flips Iq, so the current is mirrored
@@ -85,7 +85,7 @@ Partial Public Class RPMlim_kurve
                 For i = 0 To 7
                     ' The title takes up to 8 bytes of the parameter file name, skipping bytes
                     ' below 32 such as padding.
-                    If LORMETRO.Parameterfile(i) >= 32 Then Title = Title + CStr(Chr(LORMETRO.Parameterfile(i)))
+                    If LORMETRO.Parameterfile(i) >= 32 Then Title = Title + Chr(LORMETRO.Parameterfile(i))
                 Next i
                 Title = Title + ".slc"
                 myPane_AP.Title.Text = Title
@@ -304,8 +304,8 @@ Partial Public Class RPMlim_kurve
         ' The link voltage is smoothed with the same filter as Iq, starting from the previous
         ' A_UZK.
         A_UZK = 1 / (Filter + 1) * reading + (1 - 1 / (Filter + 1)) * A_UZK
-        A_RPM_OV = (data(32) + CInt(data(33) And &H7F) * 256) / 10922 * A_maxRPM
-        A_Iq = A_Amps * (data(34) + CInt(data(35) And &H7F) * 256) / 4096
+        A_RPM_OV = (data(32) + (data(33) And &H7F) * 256) / 10922 * A_maxRPM
+        A_Iq = A_Amps * (data(34) + (data(35) And &H7F) * 256) / 4096
         If (data(35) And &H80) = &H80 Then A_Iq = -A_Iq
         If LORMETRO.MStatus(LORMETRO.Zone).Projekt = 5 Then
             If (data(33) And &H80) = &H80 Then A_Iq = -A_Iq 'TDS spiegeln
@@ -325,7 +325,7 @@ Partial Public Class RPMlim_kurve
                 A_E2 = 0.02
             End If
         Else
-            A_Id = A_Amps * (data(36) + CInt(data(37) And &H7F) * 256) / 4096
+            A_Id = A_Amps * (data(36) + (data(37) And &H7F) * 256) / 4096
             If (data(37) And &H80) = &H80 Then A_Id = -A_Id
             ' Ld is sent high byte first, unlike the words around it.
             A_Ld = (data(39) + data(38) * 256) * 0.000001 '"

@@ -35,12 +35,11 @@ Partial Public Class RPMlim_kurve
 
     Sub SLK_save()
         Dim pz As Integer
-        Dim bw_length As Integer
+        Dim buffer_laenge As Integer
         Dim bw(10000) As Byte
         Dim buffer As Byte()
         Dim I As Integer
         Dim line_buffer As String
-        Dim puffer(100) As Byte
         Dim akt_punkt As Punkt
         Dim point_pinned As Boolean
         ' Allows 80 bytes per tracked point plus 500 bytes for the -1 row; every row must stay
@@ -65,10 +64,7 @@ Partial Public Class RPMlim_kurve
                 Kommentar = RPMlim_save_slk.TextBox1.Text
 
                 Dim ci As Integer
-                Dim Dateien_vergleich As String
-                Dim save_slc As Boolean
                 Dim Servo_buffer(256) As Byte
-                Dim slp_dat As String
 
                 Dateien = ""
                 'ParameterFile auslesen
@@ -88,7 +84,7 @@ Partial Public Class RPMlim_kurve
 
                 ReDim Servo_buffer(256)
                 LORMETRO.T1_Tick = 0
-                LORMETRO.LORMETRO_DLL.COM_G(CByte(24), Servo_buffer)
+                LORMETRO.LORMETRO_DLL.COM_G(24, Servo_buffer)
                 ' The extension choice must match the one in SLK_laden, or the -4 header will not
                 ' compare equal on reload.
                 If (Servo_buffer(4) = 161 Or Servo_buffer(4) = 0) Then
@@ -100,7 +96,7 @@ Partial Public Class RPMlim_kurve
                 line_buffer = "-6, " & DateiZeit & "" & vbCrLf
                 line_buffer = line_buffer & "-5, " & Kommentar & "" & vbCrLf
                 line_buffer = line_buffer & "-4, " & Dateien & "" & vbCrLf
-                line_buffer = line_buffer & "-3, W" & "1.509" & " " & LORMETRO.FirmWare_Version & "" & vbCrLf
+                line_buffer = line_buffer & "-3, W" & start.WMon_Ver & " " & LORMETRO.FirmWare_Version & "" & vbCrLf
                 line_buffer = line_buffer & "-2, " & LORMETRO.LORMETRO_Version.ToString & " SN:" & LORMETRO.MStatus(LORMETRO.Zone).SN.ToString & vbCrLf
                 bw = System.Text.Encoding.Default.GetBytes(line_buffer)
 
@@ -224,15 +220,15 @@ Partial Public Class RPMlim_kurve
 
                     ' One byte per character, so a row may only hold characters below 256.
                     For pz = 0 To Len(line_buffer) - 1
-                        buffer(pz + bw_length) = AscW(line_buffer(pz))
+                        buffer(pz + buffer_laenge) = AscW(line_buffer(pz))
                     Next
                     ' After the For loop pz equals Len(line_buffer), one past its last index, so
-                    ' bw_length grows by exactly the row length.
-                    bw_length = bw_length + pz
+                    ' buffer_laenge grows by exactly the row length.
+                    buffer_laenge = buffer_laenge + pz
                     ' The whole buffer is rescanned after every row. A comma not followed by a
                     ' space can only be a decimal comma from culture formatting, and it becomes a
                     ' dot. Field separators are always ", ", so they survive.
-                    For pz = 0 To bw_length
+                    For pz = 0 To buffer_laenge
                         If (buffer(pz) = Asc(",") And buffer(pz + 1) <> Asc(" ")) Then
                             buffer(pz) = Asc(".")
                         End If
@@ -241,7 +237,7 @@ Partial Public Class RPMlim_kurve
                 Next
                 If track.CanWrite Then
 
-                    track.Write(buffer, 0, bw_length)
+                    track.Write(buffer, 0, buffer_laenge)
                 End If
 
                 track.Close()
@@ -280,24 +276,17 @@ Partial Public Class RPMlim_kurve
 
     Private Sub SLK_laden()
         Dim bw() As Byte
-        Dim Kopf_string As String
         Dim pz As Integer
-        Dim Temp_liste As List(Of PointPair)
-        Dim dummy_single As Double
+        Dim Zeilen_RPM As Double
         Dim minus_sign As Byte
-        Dim val_j As Integer
-        Dim slp_file As String
-        Dim vergleich_string As String
+        Dim Dateien_gespeichert As String
         Dim kommaerkanntx As Boolean
         Dim sicherheitsfileload As Boolean
-        Dim point_pinned As Boolean
-        Dim Drehmoment As Double
-        Dim vergleichsstring As String
+        Dim Dateien_aktuell As String
         Dim Servo_buffer(256) As Byte
-        Dim Dummy_point As Byte
-        Dim Dummy_val As Double
+        Dim Feldnummer As Byte
+        Dim Zahlenwert As Double
 
-        Dim point_punkt As Punkt
         If SLK Is Nothing Then Exit Sub
 
         ReDim bw(1000)
@@ -313,11 +302,11 @@ Partial Public Class RPMlim_kurve
         SLK.Close()
 
 
-        Dummy_point = 0
-        dummy_single = 0
+        Feldnummer = 0
+        Zeilen_RPM = 0
 
-        vergleich_string = ""
-        vergleichsstring = ""
+        Dateien_gespeichert = ""
+        Dateien_aktuell = ""
 
         kommaerkanntx = False
         ' Lists 1 to 3 are emptied first, so a load replaces the track rather than appending to
@@ -328,63 +317,63 @@ Partial Public Class RPMlim_kurve
 
         sicherheitsfileload = False
 
-        vergleichsstring = ""
+        Dateien_aktuell = ""
         For f As Integer = 0 To 7
             If (LORMETRO.Parameterfile(f) >= 32) Then
-                vergleichsstring = vergleichsstring & Chr(LORMETRO.Parameterfile(f))
+                Dateien_aktuell = Dateien_aktuell & Chr(LORMETRO.Parameterfile(f))
             End If
         Next
-        vergleichsstring &= ".slc "
+        Dateien_aktuell &= ".slc "
         For f As Integer = 0 To 31
             If (LORMETRO.Servofile(f) >= 32) Then
-                vergleichsstring = vergleichsstring & Chr(LORMETRO.Servofile(f))
+                Dateien_aktuell = Dateien_aktuell & Chr(LORMETRO.Servofile(f))
             End If
         Next
         ' This repeats the name building from SLK_save so that it can be compared with the file's
         ' -4 header line.
         ReDim Servo_buffer(256)
         LORMETRO.T1_Tick = 0
-        LORMETRO.LORMETRO_DLL.COM_G(CByte(24), Servo_buffer)
+        LORMETRO.LORMETRO_DLL.COM_G(24, Servo_buffer)
         If (Servo_buffer(4) = 161 Or Servo_buffer(4) = 0) Then
-            vergleichsstring = vergleichsstring & ".slp"
+            Dateien_aktuell = Dateien_aktuell & ".slp"
         Else
-            vergleichsstring = vergleichsstring & ".dat"
+            Dateien_aktuell = Dateien_aktuell & ".dat"
         End If
 
         ' Each data row is "index, RPM, RPM norm, Iac, Iac norm, torque, ETA, Idc, Pv, Pmech,
-        ' A|M;". Dummy_point counts separators, and when a comma or semicolon arrives, the value
-        ' just read belongs to field Dummy_point. Field 1 is kept, field 3 pairs Iac with it,
+        ' A|M;". Feldnummer counts separators, and when a comma or semicolon arrives, the value
+        ' just read belongs to field Feldnummer. Field 1 is kept, field 3 pairs Iac with it,
         ' field 5 pairs torque with it, and field 10 holds the status letter.
         While pz <= Länge
             If (bw(pz) = Asc(",") Or bw(pz) = Asc(";")) Then ' Kopfdaten auslesen und prüfen
                 If (minus_sign = 1) Then
-                    Dummy_val = -Dummy_val
+                    Zahlenwert = -Zahlenwert
                     minus_sign = 0
                 End If
-                If (Dummy_point = 1) Then
-                    dummy_single = Math.Round(Dummy_val, 1)
-                ElseIf (Dummy_point = 3) Then
-                    Cursor_Crosshair_ZG(2, 0).Add2(dummy_single, Math.Round(Dummy_val, 1))
-                ElseIf (Dummy_point = 5) Then
-                    Cursor_Crosshair_ZG(3, 0).Add2(dummy_single, Math.Round(Dummy_val, 1))
-                ElseIf (Dummy_point = 10) Then
+                If (Feldnummer = 1) Then
+                    Zeilen_RPM = Math.Round(Zahlenwert, 1)
+                ElseIf (Feldnummer = 3) Then
+                    Cursor_Crosshair_ZG(2, 0).Add2(Zeilen_RPM, Math.Round(Zahlenwert, 1))
+                ElseIf (Feldnummer = 5) Then
+                    Cursor_Crosshair_ZG(3, 0).Add2(Zeilen_RPM, Math.Round(Zahlenwert, 1))
+                ElseIf (Feldnummer = 10) Then
                     ' Only "A" sets Z = -1 on the last added point; "M" leaves Z as Add2 set it.
                     If (bw(pz - 1) = Asc("A")) Then
                         Cursor_Crosshair_ZG(2, 0)(Cursor_Crosshair_ZG(2, 0).Count - 1).Z = -1
                     End If
                 End If
-                Dummy_point = Dummy_point + 1
-                Dummy_val = 0
+                Feldnummer = Feldnummer + 1
+                Zahlenwert = 0
             ElseIf (bw(pz) = Asc(vbLf)) Then
-                Dummy_point = 0
-                Dummy_val = 0
+                Feldnummer = 0
+                Zahlenwert = 0
             ElseIf (bw(pz) = Asc(" ")) Then
-                If (Dummy_point = 0 And Dummy_val > 0) Then
-                    Dummy_point = Dummy_point + 1
-                    Dummy_val = 0
+                If (Feldnummer = 0 And Zahlenwert > 0) Then
+                    Feldnummer = Feldnummer + 1
+                    Zahlenwert = 0
                 End If
             ElseIf (bw(pz) = Asc("-")) Then
-                If (Dummy_point = 0) Then 'Wenn eine Zeile mit Minuszahl beginnt, ist entweder ein Fehler aufgetreten, oder es wurde ein Kopfdatum gefunden
+                If (Feldnummer = 0) Then 'Wenn eine Zeile mit Minuszahl beginnt, ist entweder ein Fehler aufgetreten, oder es wurde ein Kopfdatum gefunden
                     If (bw(pz + 1) = Asc("1")) Then
                         sicherheitsfileload = False
                         ' Commas count only after a digit past the leading "-1" has been seen. The
@@ -393,51 +382,51 @@ Partial Public Class RPMlim_kurve
                         While bw(pz) <> Asc(vbLf)
                             If (bw(pz) = Asc(",")) Then
                                 If sicherheitsfileload Then
-                                    If (Dummy_point = 1) Then
-                                        cursorlabel_punkt.RPM = Math.Round(Dummy_val, 1)
+                                    If (Feldnummer = 1) Then
+                                        cursorlabel_punkt.RPM = Math.Round(Zahlenwert, 1)
                                     End If
-                                    If (Dummy_point = 3) Then
+                                    If (Feldnummer = 3) Then
                                         kontextlabel_point_pinned = True
-                                        cursorlabel_punkt.Iac = Math.Round(Dummy_val, 1)
+                                        cursorlabel_punkt.Iac = Math.Round(Zahlenwert, 1)
                                     End If
 
-                                    Dummy_point = Dummy_point + 1
-                                    Dummy_val = 0
+                                    Feldnummer = Feldnummer + 1
+                                    Zahlenwert = 0
 
                                 End If
                             End If
 
 
                             If (bw(pz) = Asc(" ")) Then
-                                If (Dummy_point = 0 And Dummy_val > 0) Then
-                                    Dummy_point = Dummy_point + 1
-                                    Dummy_val = 0
+                                If (Feldnummer = 0 And Zahlenwert > 0) Then
+                                    Feldnummer = Feldnummer + 1
+                                    Zahlenwert = 0
                                 End If
                             End If
                             If (bw(pz) = Asc(".")) Then
                                 kommaerkanntx = True
                             End If
                             If (bw(pz) >= Asc("0") And bw(pz) <= Asc("9")) Then
-                                If Dummy_point > 0 Then sicherheitsfileload = True
+                                If Feldnummer > 0 Then sicherheitsfileload = True
                                 If kommaerkanntx = False Then
-                                    Dummy_val = ((Dummy_val * 10) + (bw(pz) - Asc("0")))
+                                    Zahlenwert = ((Zahlenwert * 10) + (bw(pz) - Asc("0")))
                                 Else
                                     kommaerkanntx = False 'sollte auch funktionieren, wenn mehrere durch Komma getrennte zahlen vorhanden sind
-                                    Dummy_val = Dummy_val + ((bw(pz) - Asc("0")) / 10)
+                                    Zahlenwert = Zahlenwert + ((bw(pz) - Asc("0")) / 10)
                                 End If
                             End If
                             pz = pz + 1
                         End While
                         ' This inner loop stops on the LF and pz is then stepped past it, so the
                         ' main loop never sees that LF and the counter is reset here instead.
-                        Dummy_point = 0
+                        Feldnummer = 0
                     ElseIf (bw(pz + 1) = Asc("4")) Then
                         ' Skips the four characters "-4, " and collects the rest of the line up to
                         ' LF, leaving out a CR.
                         pz = pz + 4
-                        vergleich_string = ""
+                        Dateien_gespeichert = ""
                         While bw(pz) <> Asc(vbLf)
-                            If bw(pz) <> Asc(vbCr) Then vergleich_string = vergleich_string & Chr(bw(pz))
+                            If bw(pz) <> Asc(vbCr) Then Dateien_gespeichert = Dateien_gespeichert & Chr(bw(pz))
                             pz = pz + 1
                         End While
                     Else
@@ -458,16 +447,16 @@ Partial Public Class RPMlim_kurve
                 ' then appended as an integer digit, giving 127. The writer's "0.0" format must
                 ' stay at one decimal.
                 If kommaerkanntx = False Then
-                    Dummy_val = ((Dummy_val * 10) + (bw(pz) - Asc("0")))
+                    Zahlenwert = ((Zahlenwert * 10) + (bw(pz) - Asc("0")))
                 Else
                     kommaerkanntx = False
-                    Dummy_val = Dummy_val + ((bw(pz) - Asc("0")) / 10)
+                    Zahlenwert = Zahlenwert + ((bw(pz) - Asc("0")) / 10)
                 End If
             End If
             pz = pz + 1
         End While
         ' The flag is set when the saved controller file names equal the current ones.
-        If vergleich_string = vergleichsstring Then sicherheitsfileload = True 'oft werden slk dateien ohne richtige compilierung gespeichert...
+        If Dateien_gespeichert = Dateien_aktuell Then sicherheitsfileload = True 'oft werden slk dateien ohne richtige compilierung gespeichert...
 
     End Sub
 
