@@ -92,7 +92,7 @@ Public Class ControlTests
             Assert.EndsWith(" rpm ", S.Label13.Text)
             Assert.True(S.Label14.Text.EndsWith(" µsec") Or S.Label14.Text = R.ungültig)
             Assert.True(S.Label9.Text.StartsWith(R.Tracespeichernoch) Or S.Label9.Text.StartsWith(R.Ringpuffermitca))
-            ' Form1_Resize gibt den Werten die Höhe ihrer Beschriftung: zu niedrig zeichnet Mono nichts.
+            ' Status_Fenster_Resize gibt den Werten die Höhe ihrer Beschriftung: zu niedrig zeichnet Mono nichts.
             For Each L In {S.Label10, S.Label11, S.Label12, S.Label16, S.Label13}
                 Assert.True(L.Height >= L.Font.Height, L.Name & ": " & L.Height & " < " & L.Font.Height)
             Next

@@ -23,7 +23,7 @@ Public Class Control
         Timer1_Prog()
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+    Private Sub Control_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         ' Ein laufender Sollwert wird beim Schließen beendet (CheckBox2_CheckedChanged).
         CheckBox2.Checked = False
         If Me.WindowState = FormWindowState.Normal Then

@@ -88,7 +88,7 @@ Public Class LORMETRO
         End While
     End Sub
 
-    Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub LORMETRO_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The saved size and position are applied only once a position has been stored.
         If My.Settings.LORMETRO_position.IsEmpty = False Then
             Me.Size = My.Settings.LORMETRO_size
@@ -233,7 +233,7 @@ Public Class LORMETRO
             End If
         End If
     End Sub
-    Public Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Public Sub LORMETRO_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         ' Size and position are stored only in Normal state, so minimized or maximized bounds are
         ' never restored.
         If (Me.WindowState = FormWindowState.Normal) Then
@@ -261,7 +261,7 @@ Public Class LORMETRO
     End Sub
     Public Sub AlleFormsClose()
         ' Guards against reentry, because closing a form can call back into this routine, as
-        ' Form1_Close does. LORMETRO2 and this form are closed last, and only when their close flags
+        ' LORMETRO_Close does. LORMETRO2 and this form are closed last, and only when their close flags
         ' are 0.
         If (alleFormsClose_aktiv = 0) Then
             alleFormsClose_aktiv = 1

@@ -2,20 +2,18 @@ Public Class LORMETRO2
     Public lormetro2close As Byte
     Public PW As New LORMETROCom.PW
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Loc As Point = My.Settings.LORMETRO2_position
+    Private Sub LORMETRO2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' An empty saved position means nothing was stored yet, so the designer size and location
         ' stay.
-        If Not Loc.IsEmpty Then
+        If Not My.Settings.LORMETRO2_position.IsEmpty Then
             Me.Size = My.Settings.LORMETRO2_size
             Me.Location = My.Settings.LORMETRO2_position
         End If
 
 
-        ' Den Rest durchgehen>
         lormetro2close = 0
 
-        Text = Me.Text & "1.509 [" & Form1.WMon_Tag & "." & Form1.WMon_Min & "]"
+        Text = Me.Text & start.WMon_Ver & " [" & Form1.WMon_Tag & "." & Form1.WMon_Min & "]"
 
         ' Abfrage, welcher LORMETRO angeschlossen ist
         LORMETRO.AlteFirmware = 0
@@ -120,7 +118,7 @@ Public Class LORMETRO2
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Process.Start("www.product-homepage.example")
     End Sub
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub LORMETRO2_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
 
         ' Size and position are only saved in Normal state.
         If Me.WindowState = FormWindowState.Normal Then

@@ -4,7 +4,7 @@ Public Class LiveTrace
     Public StringBuffer As String
     Public StringBuffer_bytes(1000) As Byte
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub LiveTrace_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         mux.MUX_freigabe = 0 'neuen Timer Start aus LiveTrace frei geben
         ' TraceSpeicher_MUX stays 1 while this window is open and is reset to 0 in FormClosed.
@@ -65,7 +65,7 @@ Public Class LiveTrace
 
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub LiveTrace_Close(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
 
         mux.TraceSpeicher_MUX = 0
         mux.MUX_freigeben()

@@ -15,7 +15,7 @@ Public Class Parameter
         Parameter_lesen()
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+    Private Sub Parameter_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         If Me.WindowState = FormWindowState.Normal Then
             My.Settings.parameter_size = Me.Size
             My.Settings.parameter_position = Me.Location

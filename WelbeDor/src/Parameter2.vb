@@ -12,7 +12,7 @@ Public Class Parameter2
         Parameter.Datensatz_zeigen(Label2, TextBox1)
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+    Private Sub Parameter2_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         If Me.WindowState = FormWindowState.Normal Then
             My.Settings.parameter2_size = Me.Size
             My.Settings.parameter2_position = Me.Location

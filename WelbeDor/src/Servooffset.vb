@@ -13,7 +13,7 @@ Public Class Servooffset
         NumericUpDown1.Value = Control.Servo_Offset
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+    Private Sub Servooffset_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         If Me.WindowState = FormWindowState.Normal Then
             My.Settings.Servooffset_size = Me.Size
             My.Settings.Servooffset_position = Me.Location

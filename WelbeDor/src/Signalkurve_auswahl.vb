@@ -6,7 +6,7 @@ Public Class Signalkurve_auswahl
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' COM_9C holt den Namen der Kurve für den Titel. servo_anzeigen muss vor Show laufen,
-        ' sonst trägt gaskurven.Form1_Load die Kurven des Servosignals nicht ein.
+        ' sonst trägt gaskurven.gaskurven_Load die Kurven des Servosignals nicht ein.
         LORMETRO.COM_9C()
         gaskurven.servo_anzeigen()
         gaskurven.Show()

@@ -52,7 +52,7 @@ Public Class Signalkurveneu
     End Sub
 
     ''' <summary>
-    ''' servo_anzeigen vor Show: Form1_Load richtet die Achse nach den Kurvenbits ein (siehe gaskurven).
+    ''' servo_anzeigen vor Show: gaskurven_Load richtet die Achse nach den Kurvenbits ein (siehe gaskurven).
     ''' </summary>
     Private Sub Kurve_zeigen(ByVal Titel As String)
         servo_anzeigen()
@@ -63,7 +63,7 @@ Public Class Signalkurveneu
     End Sub
 
     Private Sub Signalkurveneu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Läuft nach gaskurven.Form1_Load; ohne gespeicherte Position bleibt dessen Lage.
+        ' Läuft nach gaskurven.gaskurven_Load; ohne gespeicherte Position bleibt dessen Lage.
         If Not My.Settings.Signalkurveneu_position.IsEmpty Then
             Me.Size = My.Settings.Signalkurveneu_size
             Me.Location = My.Settings.Signalkurveneu_position

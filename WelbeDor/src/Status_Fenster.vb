@@ -19,8 +19,8 @@ Public Class Status_Fenster
     End Sub
 
 
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        Dim font_size, font_diff, font_size_min As Single
+    Private Sub Status_Fenster_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        Dim font_size, font_size_min As Single
         ' The font follows whichever dimension is limiting at a 1.3 width/height ratio. For
         ' example, 800x400 gives 400 * 0.0625 - 9.75 = 15.25. 390x400 gives 300 * 0.0625 - 9.75 =
         ' 9.
@@ -86,7 +86,7 @@ Public Class Status_Fenster
         If PictureBox1.Size.Height > 200 Then PictureBox1.Size = New Size(Me.Width - 40, 200)
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub Status_Fenster_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         ' Bounds are stored only in the Normal state, so maximized or minimized bounds do not
         ' overwrite the restore size. The state itself is always stored.
         If Me.WindowState = FormWindowState.Normal Then
@@ -98,7 +98,7 @@ Public Class Status_Fenster
     End Sub
 
     Public Sub timer1_prog()
-        Dim string_time, string_time_ende, string_time_reststrecke As String
+        Dim string_time_ende, string_time_reststrecke As String
         Dim int_time, int_time_reststrecke As Integer
         Dim int_flash_vergangene_zeit As Single
         Dim int_flash_reststrecke As Single
@@ -219,7 +219,7 @@ Public Class Status_Fenster
                         ' The factor is 1/86400. It turns seconds into an OADate day fraction for
                         ' HH:mm:ss formatting. Durations of 24 h or more wrap, so 90000 s shows as
                         ' 01:00:00.
-                        string_time_ende = Format(CDate(System.DateTime.FromOADate(int_time * 1.1574074074074073E-05)), "HH:mm:ss")
+                        string_time_ende = Format(System.DateTime.FromOADate(int_time * 1.1574074074074073E-05), "HH:mm:ss")
                         Label9.Text = My.Resources.Resource1.Ringpuffermitca & string_time_ende & My.Resources.Resource1.secAufzeichnungslänge
                     Else
                         If LORMETRO.MStatus(LORMETRO.Zone).TB_time <= 200 Then  ' 10fache lograte
@@ -229,7 +229,7 @@ Public Class Status_Fenster
                             int_flash_vergangene_zeit = LORMETRO.MStatus(LORMETRO.Zone).Flash_Address_max * (200 - LORMETRO.MStatus(LORMETRO.Zone).TB_time) / 1000.0
                             int_time = int_flash_vergangene_zeit
                             int_time = int_time - (int_time \ 8)
-                            string_time_ende = Format(CDate(System.DateTime.FromOADate(int_time * 1.1574074074074073E-05)), "HH:mm:ss")
+                            string_time_ende = Format(System.DateTime.FromOADate(int_time * 1.1574074074074073E-05), "HH:mm:ss")
                             Label9.Text = My.Resources.Resource1.Ringpuffermitca & string_time_ende & My.Resources.Resource1.secAufzeichnungslänge & vbNewLine & Format(((LORMETRO.MStatus(LORMETRO.Zone).RB_Flags And &HF0) / 16.0 + 1.0), "0") & My.Resources.Resource1.von10Durchläufen
                         End If
                     End If
@@ -251,9 +251,9 @@ Public Class Status_Fenster
                         ' If TB_time is above 200, both durations stay 0 and are shown as
                         ' 00:00:00.
                         int_time = int_flash_vergangene_zeit
-                        string_time_ende = Format(CDate(System.DateTime.FromOADate(int_time * 1.1574074074074073E-05)), "HH:mm:ss")
+                        string_time_ende = Format(System.DateTime.FromOADate(int_time * 1.1574074074074073E-05), "HH:mm:ss")
                         int_time_reststrecke = int_flash_reststrecke
-                        string_time_reststrecke = Format(CDate(System.DateTime.FromOADate(int_time_reststrecke * 1.1574074074074073E-05)), "HH:mm:ss")
+                        string_time_reststrecke = Format(System.DateTime.FromOADate(int_time_reststrecke * 1.1574074074074073E-05), "HH:mm:ss")
                         Label9.Text = My.Resources.Resource1.Tracespeichernoch & string_time_reststrecke & My.Resources.Resource1.secvon & string_time_ende & My.Resources.Resource1.secfrei
                     End If
                 End If

@@ -13,7 +13,7 @@ Public Class Torque_vorgabe
         Iq_anzeigen()
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+    Private Sub Torque_vorgabe_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         If Me.WindowState = FormWindowState.Normal Then
             My.Settings.Torque_vorgabe_size = Me.Size
             My.Settings.Torque_vorgabe_position = Me.Location

@@ -7,10 +7,10 @@ Public Class TraceSpeicher
     ''' </summary>
     Public TraceSpeicher_Start As Byte
     ''' <summary>
-    ''' This is the counterpart of Form1_Close, which sets TraceSpeicher_MUX back to 0 and calls
+    ''' This is the counterpart of TraceSpeicher_Close, which sets TraceSpeicher_MUX back to 0 and calls
     ''' mux.MUX_freigeben, so change both together.
     ''' </summary>
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MUX_sperren(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mux.MUX_freigabe = 0
         mux.TraceSpeicher_MUX = 1
         mux.Timer1_prog()
@@ -115,7 +115,7 @@ Public Class TraceSpeicher
         End If
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+    Private Sub TraceSpeicher_Close(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         mux.TraceSpeicher_MUX = 0
         mux.MUX_freigeben()
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
@@ -147,7 +147,7 @@ Public Class TraceSpeicher
     End Sub
     
     ''' <summary>
-    ''' Both this and Form2_Load handle Load. A saved position of 0,0 counts as unsaved, as in
+    ''' Both this and MUX_sperren handle Load. A saved position of 0,0 counts as unsaved, as in
     ''' Trace_LORMETRO.
     ''' </summary>
     Private Sub TraceSpeicher_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -4,7 +4,7 @@ Public Class Trace_LORMETRO
         Me.Close()
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+    Private Sub Trace_LORMETRO_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         ' Only bounds from the Normal state are stored.
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             My.Settings.Trace_LORMETRO_size = Me.Size

@@ -49,7 +49,7 @@ Public Class Expert
     ''' Bounds are saved only in Normal state, so minimized or maximized bounds never replace the
     ''' stored ones.
     ''' </summary>
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+    Private Sub expert_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         If Me.WindowState = FormWindowState.Normal Then
             My.Settings.expert_size = Me.Size
             My.Settings.expert_position = Me.Location

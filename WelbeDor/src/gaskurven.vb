@@ -52,7 +52,7 @@ Public Class gaskurven
         Return curve(iPt).X.ToString("f0") & " µs"
     End Function
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub gaskurven_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' An empty stored position means no layout has been saved yet, so the designer defaults
         ' stay.
         If Not My.Settings.gaskurven_position.IsEmpty Then
@@ -196,7 +196,7 @@ Public Class gaskurven
         CheckBox1.Checked = False
     End Sub
 
-    Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub gaskurven_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         SetSize()
     End Sub
 
@@ -220,7 +220,7 @@ Public Class gaskurven
         ' item originally at index 3.
         menu.Items.Remove(menu.Items(0))
         menu.Items.Remove(menu.Items(2))
-        Dim item As ToolStripMenuItem = New ToolStripMenuItem
+        Dim item As ToolStripMenuItem
         ' The loop exits right after the removal so it doesn't continue over the changed
         ' collection.
         For Each item In menu.Items
@@ -254,7 +254,7 @@ Public Class gaskurven
         If myPane_GK.YAxis.Scale.Max > +105 Then myPane_GK.YAxis.Scale.Max = +105
 
     End Sub
-    Private Sub Form1_Close(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub gaskurven_Close(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         ' Eine Kurve aus einer Datei (Signalkurveneu) speichert ihr Fenster selbst und hat kein Testsignal.
         If SLP_Daten IsNot Nothing Then Exit Sub
         ' Bounds are saved only in normal state, so a maximized or minimized window doesn't
@@ -421,10 +421,10 @@ Public Class gaskurven
         If Fehler = 0 Then
             DateiBuf(4) = &HAA
             DateiBuf(5) = Signal_uS And &HFF
-            Dim temp_ As Short
-            temp_ = (Signal_uS And &HFF00)
-            temp_ = temp_ / 256
-            DateiBuf(6) = temp_
+            Dim Hochbyte As Short
+            Hochbyte = (Signal_uS And &HFF00)
+            Hochbyte = Hochbyte / 256
+            DateiBuf(6) = Hochbyte
         Else
             DateiBuf(4) = 0
             DateiBuf(5) = 0

@@ -26,7 +26,7 @@ Public Class mux
         LORMETRO.Timer2.Start()
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+    Private Sub mux_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
         If Me.WindowState = FormWindowState.Normal Then
             My.Settings.mux_size = Me.Size
             My.Settings.mux_position = Me.Location

@@ -68,13 +68,13 @@ Public Class start
 
 
             ' A result of 1 ends start-up here. All forms close and the firmware update runs with
-            ' 1509, the same number as WMon_Version. No controller view opens.
+            ' WMon_Version (1509). No controller view opens.
             If DD_DA = 1 Then 'bootloader in Eprom vorhanden
                 MsgBox(My.Resources.Resource1.KeineaktuelleLORMETROFirmwareaufderLORMETROHardwaregefunden + Chr(13) + Chr(10) + My.Resources.Resource1.Firmwaremussaktuallisiertwerden, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, Nothing)
                 LORMETRO.boot_start = 1
                 LORMETRO.AlleFormsClose()
                 ' 1 = firmware aktuallisieren
-                LORMETRO.Boot_LORMETRO.boot_firmware(LORMETRO.MStatus(LORMETRO.Zone).Projekt, 1, 1509)
+                LORMETRO.Boot_LORMETRO.boot_firmware(LORMETRO.MStatus(LORMETRO.Zone).Projekt, 1, WMon_Version)
                 Exit Sub
             End If
 
@@ -102,15 +102,14 @@ Public Class start
                 mux.MUX_available = 0
 
 
-                Dim i As Byte
-                Dim x(256) As Byte
-                i = LORMETRO.LORMETRO_DLL.Regler_Status
+                Dim Status As Byte
+                Status = LORMETRO.LORMETRO_DLL.Regler_Status
 
 
                 ' Status 1 opens LORMETRO2 with the password reset and PW_richtig = 0. Status 2 opens
                 ' LORMETRO and starts its Timer2. Any other status closes USB and keeps this window
                 ' open.
-                If i = 1 Then     'ungültiges os
+                If Status = 1 Then     'ungültiges os
                     PW_DA = 1
                     ' ** Password versuch  ### 081027
 
@@ -119,7 +118,7 @@ Public Class start
 
                     LORMETRO2.Show()
                     Me.Close()
-                ElseIf i = 2 Then 'gültiges os
+                ElseIf Status = 2 Then 'gültiges os
                     PW_DA = 0
                     ' ** Password richtig  ### 081027
 
@@ -188,7 +187,7 @@ Public Class start
 
 
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub start_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         ' Size and position are saved only in the Normal window state.
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             My.Settings.start_size = Me.Size

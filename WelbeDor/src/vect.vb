@@ -4,7 +4,7 @@ Public Class vect
 
 
     ''' <summary>
-    ''' Set in Form1_Load. zeiger and Timer1_prog use it, so they must not run before the form has
+    ''' Set in vect_Load. zeiger and Timer1_prog use it, so they must not run before the form has
     ''' loaded.
     ''' </summary>
     Dim myPane_VC As GraphPane
@@ -24,7 +24,7 @@ Public Class vect
         Return "X: " & curve(iPt).X.ToString("f0") & "  Y: " & curve(iPt).Y.ToString("f0")
     End Function
 
-    Public Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Public Sub vect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Point.Empty means no position was saved. A window closed exactly at (0,0) is treated the
         ' same way.
         If Not My.Settings.vect_position.IsEmpty Then
@@ -78,7 +78,7 @@ Public Class vect
     End Sub
 
 
-    Private Sub Form1_Resize(
+    Private Sub vect_Resize(
     ByVal sender As Object,
     ByVal e As System.EventArgs) Handles MyBase.Resize
 
@@ -88,11 +88,9 @@ Public Class vect
 
     Sub SetSize()
 
-        Dim location1 As New Point(10, 10)
-
         Dim small_rect As New Size()
 
-        zg1.Location = location1
+        zg1.Location = New Point(10, 10)
 
         ' Keeps the plot square so the circles stay round, with a 10-pixel margin. A 400×300
         ' client area gives 280×280.
@@ -117,7 +115,7 @@ Public Class vect
     Private Sub zg1_ZoomEvent(ByVal control As ZedGraphControl,
                                   ByVal oldState As ZoomState, ByVal newState As ZoomState) Handles zg1.ZoomEvent
 
-        ' Repeats the axis set-up of Form1_Load after every zoom.
+        ' Repeats the axis set-up of vect_Load after every zoom.
         myPane_VC.XAxis.IsVisible = True
         myPane_VC.YAxis.IsVisible = True
         myPane_VC.XAxis.Cross = 0
@@ -135,15 +133,6 @@ Public Class vect
     ''' farbe 0 is red, 1 blue, 2 green and 3 black; any other value draws nothing.
     ''' </summary>
     Sub zeiger(ByRef x1 As Integer, ByRef y1 As Integer, ByRef x2 As Integer, ByRef y2 As Integer, ByRef farbe As Byte)
-        Dim ple As Double = 0
-        Dim lle As Double = 0
-
-
-        lle = Math.Sqrt((x2 - x1) ^ 2 + (y2 - y1) ^ 2) / 5
-        ple = Math.Atan((y2 - y1) / (x2 - x1))
-        If (x2 - x1) < 0 Then
-            ple = ple + Math.PI
-        End If
         If farbe = 0 Then
             Dim vektor As ArrowObj = New ArrowObj(Color.Red, 2, x1, y1, x2, y2)
             myPane_VC.GraphObjList.Add(vektor)
@@ -164,7 +153,7 @@ Public Class vect
 
     End Sub
 
-    Private Sub Form1_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub vect_Close(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         ' Size and position are saved only in the Normal state, so a maximised or minimised close
         ' keeps the last normal bounds. The state is always saved.
         If Me.WindowState = FormWindowState.Normal Then
@@ -202,7 +191,7 @@ Public Class vect
     Dim V_Scale As Single
     Dim V_UQ As Single
     Dim V_UD As Single
-    Dim Idummy As Integer
+    Dim Rohwert As Integer
 
     Sub COM_VECT()
         Dim myParaArr(256) As Byte
@@ -212,30 +201,30 @@ Public Class vect
         If myParaArr(1) > 8 Then
 
             V_MaxRPM = myParaArr(3) + myParaArr(4) * 256
-            Idummy = myParaArr(5) + myParaArr(6) * 256
+            Rohwert = myParaArr(5) + myParaArr(6) * 256
             ' Two bytes, low byte first, read as a signed 16-bit value. FF FF gives 65535, and
             ' minus 65536 that is -1.
-            If (Idummy > 32767) Then Idummy = Idummy - 65536
-            V_msRPM = Idummy
+            If (Rohwert > 32767) Then Rohwert = Rohwert - 65536
+            V_msRPM = Rohwert
             ' A raw value of 1500 gives 1.5. V_R divides by 1000 and V_L by 1000000 in the same
             ' way.
             V_KE = (myParaArr(7) + myParaArr(8) * 256) / 1000
             V_PP = myParaArr(9)
-            Idummy = myParaArr(10) + myParaArr(11) * 256
-            If (Idummy > 32767) Then Idummy = Idummy - 65536
-            V_msIQ = Idummy
-            Idummy = myParaArr(12) + myParaArr(13) * 256
-            If (Idummy > 32767) Then Idummy = Idummy - 65536
-            V_msID = Idummy
+            Rohwert = myParaArr(10) + myParaArr(11) * 256
+            If (Rohwert > 32767) Then Rohwert = Rohwert - 65536
+            V_msIQ = Rohwert
+            Rohwert = myParaArr(12) + myParaArr(13) * 256
+            If (Rohwert > 32767) Then Rohwert = Rohwert - 65536
+            V_msID = Rohwert
             V_R = (myParaArr(14) + myParaArr(15) * 256) / 1000
             V_L = (myParaArr(16) + myParaArr(17) * 256) / 1000000
             V_Amps = myParaArr(18) + myParaArr(19) * 256
-            Idummy = myParaArr(20) + myParaArr(21) * 256
-            If (Idummy > 32767) Then Idummy = Idummy - 65536
-            V_UQ = Idummy
-            Idummy = myParaArr(22) + myParaArr(23) * 256
-            If (Idummy > 32767) Then Idummy = Idummy - 65536
-            V_UD = Idummy
+            Rohwert = myParaArr(20) + myParaArr(21) * 256
+            If (Rohwert > 32767) Then Rohwert = Rohwert - 65536
+            V_UQ = Rohwert
+            Rohwert = myParaArr(22) + myParaArr(23) * 256
+            If (Rohwert > 32767) Then Rohwert = Rohwert - 65536
+            V_UD = Rohwert
 
 
             ' A V_msRPM of &H2AAA (10922) gives V_MaxRPM. Example: V_msRPM 10922, V_MaxRPM 3000
