@@ -20,7 +20,7 @@ Public Class RPMlimTests
     Private Shared Function Punkte(ByVal f As Object, ByVal Index As Integer) As List(Of Punkt)
         Dim Poly = CType(Feld(f, "Polygonliste"), Polygonlist).Polygone(Index)
         Dim Alle = CType(Feld(f, "Punktliste"), Punktlist).Punkte
-        Return Enumerable.Range(1, Poly.Count).Select(Function(j) Alle(Poly.Polygonpunkte(j).bk)).ToList()
+        Return Enumerable.Range(1, Poly.Count).Select(Function(j) Alle(Poly.Polygonpunkte(j).Pointer)).ToList()
     End Function
 
     ' Verbindet wie start_Load und LORMETRO (USB, Kennung C) und öffnet das Fenster wie Expert.Button1.

@@ -27,7 +27,7 @@ Partial Public Class RPMlim_kurve
         Return Liste.Count
     End Function
     ''' <summary>
-    ''' Copies every point into the shared Punktliste and stores only its index (bk) in the new
+    ''' Copies every point into the shared Punktliste and stores only its index (Pointer) in the new
     ''' polygon. The return type is UInt16, so more than 65535 polygons throw OverflowException on
     ''' return.
     ''' </summary>
@@ -52,7 +52,7 @@ Partial Public Class RPMlim_kurve
         For j = 1 To TPLISTE.Count
             Polygonliste.Polygone(Polygonliste.Count).Count += 1
             With Polygonliste.Polygone(Polygonliste.Count).Polygonpunkte(Polygonliste.Polygone(Polygonliste.Count).Count)
-                .bk = Add_Point_to_Punktliste(TPLISTE.Punkte(j), Punktliste)
+                .Pointer = Add_Point_to_Punktliste(TPLISTE.Punkte(j), Punktliste)
             End With
         Next
 
@@ -88,15 +88,15 @@ Partial Public Class RPMlim_kurve
             ' last RPM, and the list ends back on the axis at the first start, so one filled curve
             ' covers all of them. A ring from 100 to 500 RPM gets (100, 0) before it and (500, 0)
             ' after it.
-            If area.Count > 1 Then Zedgraphlist(index, 0).Add(Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(1).bk).RPM, 0)
+            If area.Count > 1 Then Zedgraphlist(index, 0).Add(Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(1).Pointer).RPM, 0)
             For j = 1 To Polygonliste.Polygone(area.Polygon(i)).Count
-                k0 = Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(j).bk).RPM
-                k1 = Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(j).bk).Iac
+                k0 = Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(j).Pointer).RPM
+                k1 = Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(j).Pointer).Iac
                 Zedgraphlist(index, 0).Add(k0, k1)
             Next
-            If area.Count > 1 Then Zedgraphlist(index, 0).Add(Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(Polygonliste.Polygone(area.Polygon(i)).Count).bk).RPM, 0)
+            If area.Count > 1 Then Zedgraphlist(index, 0).Add(Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(Polygonliste.Polygone(area.Polygon(i)).Count).Pointer).RPM, 0)
         Next
-        If area.Count > 1 Then Zedgraphlist(index, 0).Add(Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(1)).Polygonpunkte(1).bk).RPM, 0)
+        If area.Count > 1 Then Zedgraphlist(index, 0).Add(Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(1)).Polygonpunkte(1).Pointer).RPM, 0)
 
         ZG_Polygon_Counter += 1
     End Sub
@@ -113,9 +113,9 @@ Partial Public Class RPMlim_kurve
         For i = 1 To area.Count
             For j = 1 To Polygonliste.Polygone(area.Polygon(i)).Count
 
-                k0 = Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(j).bk).RPM
+                k0 = Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(j).Pointer).RPM
 
-                k1 = Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(j).bk).Iac
+                k1 = Punktliste.Punkte(Polygonliste.Polygone(area.Polygon(i)).Polygonpunkte(j).Pointer).Iac
                 Zedgraphlist(0, i - 1).Add(k0, k1)
             Next
             ZG_Polygon_Counter += 1
@@ -227,12 +227,12 @@ Partial Public Class RPMlim_kurve
                     ' Clipper works on integers, so coordinates are scaled by 100 for 0.01
                     ' resolution: 1234.567 RPM becomes 123457. A value whose scaled form does not
                     ' fit Int32 becomes Int32.MaxValue instead of aborting the clip.
-                    xpt_rpm = (Punktliste.Punkte(Polygonliste.Polygone(EingangsArea1.Polygon(i)).Polygonpunkte(j).bk).RPM * 100)
+                    xpt_rpm = (Punktliste.Punkte(Polygonliste.Polygone(EingangsArea1.Polygon(i)).Polygonpunkte(j).Pointer).RPM * 100)
                 Catch ex As OverflowException
                     xpt_rpm = Int32.MaxValue
                 End Try
                 Try
-                    ypt_iq = (Punktliste.Punkte(Polygonliste.Polygone(EingangsArea1.Polygon(i)).Polygonpunkte(j).bk).Iac * 100)
+                    ypt_iq = (Punktliste.Punkte(Polygonliste.Polygone(EingangsArea1.Polygon(i)).Polygonpunkte(j).Pointer).Iac * 100)
                 Catch ex As OverflowException
                     ypt_iq = Int32.MaxValue
                 End Try
@@ -255,12 +255,12 @@ Partial Public Class RPMlim_kurve
 
                 Try
 
-                    xcpt_rpm = (Punktliste.Punkte(Polygonliste.Polygone(EingangsArea2.Polygon(i)).Polygonpunkte(j).bk).RPM * 100)
+                    xcpt_rpm = (Punktliste.Punkte(Polygonliste.Polygone(EingangsArea2.Polygon(i)).Polygonpunkte(j).Pointer).RPM * 100)
                 Catch ex As OverflowException
                     xcpt_rpm = Int32.MaxValue
                 End Try
                 Try
-                    ycpt_iq = (Punktliste.Punkte(Polygonliste.Polygone(EingangsArea2.Polygon(i)).Polygonpunkte(j).bk).Iac * 100)
+                    ycpt_iq = (Punktliste.Punkte(Polygonliste.Polygone(EingangsArea2.Polygon(i)).Polygonpunkte(j).Pointer).Iac * 100)
                 Catch ex As OverflowException
                     ycpt_iq = Int32.MaxValue
                 End Try
@@ -389,8 +389,8 @@ Partial Public Class RPMlim_kurve
             'Bestimme die Pointlist
             For j = 1 To Polygonliste.Polygone(Area.Polygon(i)).Count
                 p = New ClipperLib.IntPoint
-                xpt_rpm = (Punktliste.Punkte(Polygonliste.Polygone(Area.Polygon(i)).Polygonpunkte(j).bk).RPM * Skalierfaktor)
-                ypt_iq = (Punktliste.Punkte(Polygonliste.Polygone(Area.Polygon(i)).Polygonpunkte(j).bk).Iac * Skalierfaktor)
+                xpt_rpm = (Punktliste.Punkte(Polygonliste.Polygone(Area.Polygon(i)).Polygonpunkte(j).Pointer).RPM * Skalierfaktor)
+                ypt_iq = (Punktliste.Punkte(Polygonliste.Polygone(Area.Polygon(i)).Polygonpunkte(j).Pointer).Iac * Skalierfaktor)
                 p.X = xpt_rpm
                 p.Y = ypt_iq
 

@@ -20,15 +20,7 @@ Namespace Global.lormetroGraph
 
     ' Verweis auf einen Punkt der Punktliste
     Public Structure Punktverweis
-        Public bk As Integer
-        Public Property Pointer As Integer
-            Get
-                Return bk
-            End Get
-            Set(value As Integer)
-                bk = value
-            End Set
-        End Property
+        Public Pointer As Integer
     End Structure
 
     Public Structure Polygon
